@@ -1,0 +1,12 @@
+''' <summary>
+''' Timing and team overview; no member here takes an argument.
+''' </summary>
+Public Interface IViewFormTiming_Team
+    Inherits IChildView
+
+    Sub UpdateWorkPackages()
+    Sub UpdateMileStones()
+    Sub UpdateTeamMembers()
+    Sub UpdateView()
+
+End Interface

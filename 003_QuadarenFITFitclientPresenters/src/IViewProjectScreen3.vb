@@ -1,0 +1,10 @@
+Imports Quadaren.FIT.Fitclient.Business.DataHolders
+
+''' <summary>
+''' Third proposal page; its only member is given the revision to show.
+''' </summary>
+Public Interface IViewProjectScreen3
+    Inherits IChildView, IViewFormProjectEditorChild
+
+    Sub UpdateView(ByVal project As ProjectProposalRevision)
+End Interface

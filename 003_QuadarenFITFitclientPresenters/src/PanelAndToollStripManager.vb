@@ -1,0 +1,48 @@
+Imports System.Windows.Forms
+Imports System.Drawing
+
+Public Class PanelAndToollStripManager
+
+    Public Shared Sub MergePanels(ByVal parent As IViewFormMain, ByVal child As IChildView)
+
+        ' Takes the child out of top-level mode before its panel is moved into the parent's
+        ' container.
+        child.UpdateTopLevel(False)
+        parent.GetMainPanel.Controls.Add(child.GetMainPanel)
+
+    End Sub
+
+    Public Shared Sub MergePanels(ByVal parent As IChildView, ByVal child As IChildView)
+
+        child.UpdateTopLevel(False)
+        parent.GetChildPanel.Controls.Add(child.GetMainPanel)
+        ' Copies the child's scroll minimum so the parent's child panel can scroll over the
+        ' child's full size.
+        parent.GetChildPanel.AutoScrollMinSize = New Size(child.GetMainPanel.AutoScrollMinSize.Width, child.GetMainPanel.AutoScrollMinSize.Height)
+
+    End Sub
+
+    Public Shared Sub MergeToolStrips(ByVal parent As IViewFormMain, ByVal child As IChildView)
+
+        ' Moves the child's items into the parent toolstrip until RevertMergedToolStrips undoes
+        ' the merge.
+        ToolStripManager.Merge(child.GetToolstrip, parent.GetToolstrip)
+
+    End Sub
+
+    Public Shared Sub MergeToolStrips(ByVal parent As IChildView, ByVal child As IChildView)
+
+        ToolStripManager.Merge(child.GetToolstrip, parent.GetToolstrip)
+
+    End Sub
+
+    Public Shared Sub RevertMergedToolStrips(ByVal parent As IViewFormMain)
+
+        ' Undoes every merge into the main toolstrip, then repaints it so removed child items
+        ' vanish.
+        ToolStripManager.RevertMerge(parent.GetToolstrip)
+        parent.GetToolstrip.Invalidate()
+
+    End Sub
+
+End Class
