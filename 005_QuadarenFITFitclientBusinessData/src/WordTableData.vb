@@ -6,7 +6,7 @@ Public Class WordTableData
     Inherits AbstractWordData
 
 #Region "Property Declarations"
-    Dim m_WordDataType As WordDataType = WordDataType.Table
+    Dim m_WordDataType As WordDataType = WordDataType.WordTable
     ''' <summary>
     ''' Both lists start as Nothing. Whatever list is assigned is used as given, not copied.
     ''' </summary>

@@ -6,7 +6,7 @@ Public Class WordTextData
     Inherits AbstractWordData
 
 #Region "Property Declarations"
-    Dim m_WordDataType As WordDataType = WordDataType.Text
+    Dim m_WordDataType As WordDataType = WordDataType.WordText
     Private m_ReplaceWith As String
 
 #End Region

@@ -87,7 +87,7 @@ Partial Class FormOverview
         Me.ListViewName.Location = New System.Drawing.Point(0, 0)
         Me.ListViewName.MultiSelect = False
         Me.ListViewName.Name = "ListViewName"
-        Me.ListViewName.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.Table
+        Me.ListViewName.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewName.Size = New System.Drawing.Size(493, 113)
         Me.ListViewName.TabIndex = 0
         Me.ListViewName.UseCompatibleStateImageBehavior = False
@@ -119,7 +119,7 @@ Partial Class FormOverview
         Me.ListViewRevision.Location = New System.Drawing.Point(0, 0)
         Me.ListViewRevision.MultiSelect = False
         Me.ListViewRevision.Name = "ListViewRevision"
-        Me.ListViewRevision.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.Table
+        Me.ListViewRevision.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewRevision.Size = New System.Drawing.Size(493, 124)
         Me.ListViewRevision.TabIndex = 1
         Me.ListViewRevision.UseCompatibleStateImageBehavior = False

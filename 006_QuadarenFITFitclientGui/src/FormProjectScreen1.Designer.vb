@@ -136,7 +136,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxAuditor.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxAuditor.ListView.MultiSelect = False
         Me.ListViewComboBoxAuditor.ListView.Name = ""
-        Me.ListViewComboBoxAuditor.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.States
+        Me.ListViewComboBoxAuditor.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxAuditor.ListView.Size = New System.Drawing.Size(300, 200)
         Me.ListViewComboBoxAuditor.ListView.TabIndex = 0
         Me.ListViewComboBoxAuditor.ListView.View = System.Windows.Forms.View.Details
@@ -185,7 +185,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxRevisionStatus.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxRevisionStatus.ListView.MultiSelect = False
         Me.ListViewComboBoxRevisionStatus.ListView.Name = ""
-        Me.ListViewComboBoxRevisionStatus.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.States
+        Me.ListViewComboBoxRevisionStatus.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxRevisionStatus.ListView.Size = New System.Drawing.Size(121, 200)
         Me.ListViewComboBoxRevisionStatus.ListView.TabIndex = 0
         Me.ListViewComboBoxRevisionStatus.ListView.View = System.Windows.Forms.View.Details
@@ -265,7 +265,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxCoordinator.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxCoordinator.ListView.MultiSelect = False
         Me.ListViewComboBoxCoordinator.ListView.Name = ""
-        Me.ListViewComboBoxCoordinator.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.States
+        Me.ListViewComboBoxCoordinator.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxCoordinator.ListView.Size = New System.Drawing.Size(300, 200)
         Me.ListViewComboBoxCoordinator.ListView.TabIndex = 0
         Me.ListViewComboBoxCoordinator.ListView.View = System.Windows.Forms.View.Details
@@ -295,7 +295,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxPusher.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxPusher.ListView.MultiSelect = False
         Me.ListViewComboBoxPusher.ListView.Name = ""
-        Me.ListViewComboBoxPusher.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.States
+        Me.ListViewComboBoxPusher.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxPusher.ListView.Size = New System.Drawing.Size(300, 200)
         Me.ListViewComboBoxPusher.ListView.TabIndex = 0
         Me.ListViewComboBoxPusher.ListView.View = System.Windows.Forms.View.Details
@@ -325,7 +325,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxSponsor.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxSponsor.ListView.MultiSelect = False
         Me.ListViewComboBoxSponsor.ListView.Name = ""
-        Me.ListViewComboBoxSponsor.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.States
+        Me.ListViewComboBoxSponsor.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxSponsor.ListView.Size = New System.Drawing.Size(300, 200)
         Me.ListViewComboBoxSponsor.ListView.TabIndex = 0
         Me.ListViewComboBoxSponsor.ListView.View = System.Windows.Forms.View.Details
@@ -356,7 +356,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxSubCategory.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxSubCategory.ListView.MultiSelect = False
         Me.ListViewComboBoxSubCategory.ListView.Name = ""
-        Me.ListViewComboBoxSubCategory.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.States
+        Me.ListViewComboBoxSubCategory.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxSubCategory.ListView.Size = New System.Drawing.Size(121, 200)
         Me.ListViewComboBoxSubCategory.ListView.TabIndex = 0
         Me.ListViewComboBoxSubCategory.ListView.View = System.Windows.Forms.View.Details
@@ -383,7 +383,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxCategory.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxCategory.ListView.MultiSelect = False
         Me.ListViewComboBoxCategory.ListView.Name = ""
-        Me.ListViewComboBoxCategory.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.States
+        Me.ListViewComboBoxCategory.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxCategory.ListView.Size = New System.Drawing.Size(121, 200)
         Me.ListViewComboBoxCategory.ListView.TabIndex = 0
         Me.ListViewComboBoxCategory.ListView.View = System.Windows.Forms.View.Details

@@ -140,7 +140,7 @@ Partial Class FormTiming_Team
         Me.ListViewWorkPackage.Location = New System.Drawing.Point(0, 25)
         Me.ListViewWorkPackage.MultiSelect = False
         Me.ListViewWorkPackage.Name = "ListViewWorkPackage"
-        Me.ListViewWorkPackage.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SortOrder
+        Me.ListViewWorkPackage.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewWorkPackage.Size = New System.Drawing.Size(403, 162)
         Me.ListViewWorkPackage.TabIndex = 0
         Me.ListViewWorkPackage.UseCompatibleStateImageBehavior = False
@@ -207,7 +207,7 @@ Partial Class FormTiming_Team
         Me.ListViewMilestones.Location = New System.Drawing.Point(0, 25)
         Me.ListViewMilestones.MultiSelect = False
         Me.ListViewMilestones.Name = "ListViewMilestones"
-        Me.ListViewMilestones.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SortOrder
+        Me.ListViewMilestones.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewMilestones.Size = New System.Drawing.Size(403, 177)
         Me.ListViewMilestones.TabIndex = 1
         Me.ListViewMilestones.UseCompatibleStateImageBehavior = False
@@ -289,7 +289,7 @@ Partial Class FormTiming_Team
         Me.ListViewTeam.Location = New System.Drawing.Point(0, 25)
         Me.ListViewTeam.MultiSelect = False
         Me.ListViewTeam.Name = "ListViewTeam"
-        Me.ListViewTeam.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SortOrder
+        Me.ListViewTeam.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewTeam.Size = New System.Drawing.Size(403, 368)
         Me.ListViewTeam.TabIndex = 0
         Me.ListViewTeam.UseCompatibleStateImageBehavior = False

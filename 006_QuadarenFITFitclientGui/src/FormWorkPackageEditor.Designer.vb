@@ -83,7 +83,7 @@ Partial Class FormWorkPackageEditor
         Me.ListViewComboBoxResponsible.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxResponsible.ListView.MultiSelect = False
         Me.ListViewComboBoxResponsible.ListView.Name = ""
-        Me.ListViewComboBoxResponsible.ListView.SelectSmallImageList = Quadaren.FIT.Fitclient.CustomControls.ExtendedListView.SelectedSmallImageList.StateImageList
+        Me.ListViewComboBoxResponsible.ListView.SelectSmallImageList = Quadaren.FIT.Fitclient.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxResponsible.ListView.Size = New System.Drawing.Size(300, 200)
         Me.ListViewComboBoxResponsible.ListView.TabIndex = 0
         Me.ListViewComboBoxResponsible.ListView.View = System.Windows.Forms.View.Details

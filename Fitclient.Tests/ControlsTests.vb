@@ -1,0 +1,58 @@
+''' <summary>
+''' Rules of the C# controls that every list of the program rests on.
+''' </summary>
+Public Class ControlsTests
+
+    <Fact>
+    Public Sub FourStateItemKeepsStateAndImageIndexInStep()
+        Dim item As New FourStateListViewItem("a")
+        Assert.Equal(FourStateListViewItem.CheckStates.None, item.Checked)
+
+        item.Checked = FourStateListViewItem.CheckStates.Undetermined
+        Assert.Equal(2, item.ImageIndex)
+
+        item.ImageIndex = 1
+        Assert.Equal(FourStateListViewItem.CheckStates.Check, item.Checked)
+
+        ' An index outside -1..2 leaves the state as it was.
+        item.ImageIndex = 3
+        Assert.Equal(FourStateListViewItem.CheckStates.Check, item.Checked)
+    End Sub
+
+    Private Class ClickableListView
+        Inherits ExtendedListView
+
+        Public Sub ClickColumn(ByVal column As Integer)
+            OnColumnClick(New ColumnClickEventArgs(column))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub VirtualListViewAsksItsOwnerToSortAndFlipsOrderOnSecondClick()
+        Dim listView As New ClickableListView()
+        listView.Columns.Add("Name")
+        listView.Columns.Add("Description")
+        listView.VirtualMode = True
+        Dim requests As New List(Of SortVirtualExtendedListviewEventArgs)
+        AddHandler listView.SortVirtualExtendedListview, Sub(sender, args) requests.Add(args)
+
+        listView.ClickColumn(1)
+        listView.ClickColumn(1)
+        listView.ClickColumn(0)
+
+        Assert.Equal(3, requests.Count)
+        Assert.Equal(SortOrder.Ascending, requests(0).Order)
+        Assert.Equal(1, requests(0).ColumnIndex)
+        Assert.Equal(SortOrder.Descending, requests(1).Order)
+        ' Another column starts again in ascending order.
+        Assert.Equal(SortOrder.Ascending, requests(2).Order)
+        Assert.Equal(0, requests(2).ColumnIndex)
+    End Sub
+
+    <Fact>
+    Public Sub ListViewLoadsItsStateImages()
+        Dim listView As New ExtendedListView()
+        Assert.Equal(4, listView.SmallImageList.Images.Count)
+    End Sub
+
+End Class
