@@ -40,7 +40,11 @@ Public Class PanelAndToollStripManager
 
         ' Undoes every merge into the main toolstrip, then repaints it so removed child items
         ' vanish.
-        ToolStripManager.RevertMerge(parent.GetToolstrip)
+        Try
+            ToolStripManager.RevertMerge(parent.GetToolstrip)
+        Catch ex As ArgumentNullException
+            ' Mono throws when nothing is merged yet, where .NET Framework returns False.
+        End Try
         parent.GetToolstrip.Invalidate()
 
     End Sub

@@ -79,6 +79,19 @@ End Sub
 #End Region
 
 #Region " HELPER METHODS "
+Private Sub Check()
+    ' The typed name is the one UserName gives from now on.
+    Me.InternalUserName = Me.TextBoxUserName.Text
+    Me.VerifyUser.SetUserName = Me.InternalUserName
+    Me.VerifyUser.SetPassword = Me.TextBoxPassword.Text
+    Me.VerifyUser.Authenticate()
+    If Me.VerifyUser.IsAuthenticated Then
+        HideForm()
+    Else
+        UpdateLabelWrongIdentification(System.Drawing.Color.Red, "Wrong identification", True)
+    End If
+End Sub
+
 Private Sub HideForm()
     ' Hiding instead of closing keeps the form and VerifyUser alive, so the caller can still read
     ' IsAuthenticated and UserName.
@@ -105,11 +118,11 @@ Private Sub UpdateLabelWrongIdentification(ByVal foreColor As System.Drawing.Col
 End Sub
 
 Private Function GetConnectionString() As String
-    Dim connectionString As String = "Data Source=10.40.10.231,1433;Network Library=DBMSSOCN;Initial Catalog=PWD;User ID=usPWD;Password=<production-password>"
+    Dim connectionString As String = My.Settings.PWDConnectionString
     ' Debug mode switches to the second database; the choice is fixed when the constructor builds
     ' VerifyUser.
     If Me.IsDebugMode Then
-        connectionString = "Data Source=10.40.10.188,1433;Network Library=DBMSSOCN;Initial Catalog=PWD;User ID=usDEV;Password=<development-password>"
+        connectionString = My.Settings.PWDDebugConnectionString
     End If
     Return connectionString
 End Function

@@ -4,6 +4,7 @@
 <Serializable()> _
 Public Class Milestone
     Implements IDeepClone(Of Milestone)
+    Implements IIdentifier
 
     ''' <summary>
     ''' -1 is the Id of a new instance.
@@ -30,7 +31,7 @@ Public Class Milestone
     Private m_BeginDate As Date
     Private m_EndDate As Date
 
-    Overridable Property Id() As Integer
+    Overridable Property Id() As Integer Implements IIdentifier.Id
         Get
             Return m_Id
         End Get

@@ -24,9 +24,9 @@ Public Class SqlCategory
         Try
             Return m_GenericNhbDao.GetAll(CType(session, SqlSession).Session)
 
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             ' Only the message and the inner exception are carried over; the
-            ' NHibernateException itself is not attached to the RepositoryException.
+            ' HibernateException itself is not attached to the RepositoryException.
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
 
@@ -44,7 +44,7 @@ Public Class SqlCategory
             Dim myCriteria As ICriterion() = {New LikeExpression(DESCRIPTION_PROPERTY, description, MatchMode.Exact)}
 
             myCategory = m_GenericNhbDao.GetForCriteria(CType(session, SqlSession).Session, myCriteria, myOrders)
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
         Return myCategory
@@ -67,7 +67,7 @@ Public Class SqlCategory
 
             myCategory = m_GenericNhbDao.GetForCriteria(CType(session, SqlSession).Session, myCriterion, myOrder)
 
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
 
@@ -78,7 +78,7 @@ Public Class SqlCategory
 
         Try
             m_GenericNhbDao.Delete(CType(session, SqlSession).Session, category)
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
     End Sub
@@ -86,7 +86,7 @@ Public Class SqlCategory
     Public Sub Save(ByVal session As ISessionDao, ByVal category As Category) Implements Business.ICategoryDao.Save
         Try
             m_GenericNhbDao.SaveOrUpdate(CType(session, SqlSession).Session, category)
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
     End Sub

@@ -25,7 +25,7 @@ Public Class SqlEmployee
             Dim myCriterion As ICriterion() = {Restrictions.IsNull(ACTIVE)}
             myEmployeelist = m_GenericNhbDao.GetForCriteria(CType(session, SqlSession).Session, myCriterion, Nothing)
 
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
         Return myEmployeelist
@@ -42,7 +42,7 @@ Public Class SqlEmployee
             Dim myCriteria As ICriterion() = {New LikeExpression(EMPLOYEEID_PROPERTY, employeeID.ToString(), MatchMode.Exact)}
 
             myEmployee = m_GenericNhbDao.GetForCriteria(CType(session, SqlSession).Session, myCriteria, myOrders)
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
         Return myEmployee

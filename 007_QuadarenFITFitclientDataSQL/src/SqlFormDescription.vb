@@ -23,8 +23,8 @@ Public Class SqlFormDescription
     Public Function GetAllFormDescriptions(ByVal session As ISessionDao) As System.Collections.Generic.IList(Of FormDescription) Implements Business.IFormDescriptionDao.GetAllFormDescriptions
         Try
             Return m_GenericNhbDao.GetAll(CType(session, SqlSession).Session)
-        Catch nhe As NHibernateException
-            ' Only the message and inner exception of the NHibernateException are kept in the
+        Catch nhe As HibernateException
+            ' Only the message and inner exception of the HibernateException are kept in the
             ' RepositoryException.
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try

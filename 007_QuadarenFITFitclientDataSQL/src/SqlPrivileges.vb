@@ -26,7 +26,7 @@ Public Class SqlPrivileges
             Dim myCriteria As ICriterion() = {New LikeExpression(EMPLOYEEID_PROPERTY, employeeId, MatchMode.Exact)}
 
             myPrivilegesList = m_GenericNhbDao.GetForCriteria(CType(session, SqlSession).Session, myCriteria, myOrders)
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
         Return myPrivilegesList

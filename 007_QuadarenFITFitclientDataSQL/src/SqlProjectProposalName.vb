@@ -14,7 +14,7 @@ Public Class SqlProjectProposalName
 
     ''' <summary>
     ''' Returns every ProjectProposalName with no filter or order passed. There is no Try here,
-    ''' so an NHibernateException reaches the caller unwrapped.
+    ''' so an HibernateException reaches the caller unwrapped.
     ''' </summary>
     Public Function GetAllProjectProposalNames(ByVal session As ISessionDao) As System.Collections.Generic.IList(Of ProjectProposalName) Implements Business.IProjectProposalNameDao.GetAllProjectProposalNames
 

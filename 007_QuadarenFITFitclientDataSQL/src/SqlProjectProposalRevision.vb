@@ -48,7 +48,7 @@ Public Class SqlProjectProposalRevision
 
             End If
 
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
         Return myProjectProposalRevisionList
@@ -64,7 +64,7 @@ Public Class SqlProjectProposalRevision
             myCriterion = {New LikeExpression(ID_PROPERTY, id.ToString(), MatchMode.Exact)}
 
             myProjectProposalRevision = m_GenericNhbDao.GetForCriteria(CType(session, SqlSession).Session, myCriterion, myOrder)
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
         Return myProjectProposalRevision
@@ -81,7 +81,7 @@ Public Class SqlProjectProposalRevision
             End If
             ' The same instance the caller passed in is returned in both branches.
             Return projectProposalRevision
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
     End Function

@@ -22,8 +22,8 @@ Public Class SqlRevisionStatus
         Try
             Return m_GenericNhbDao.GetAll(CType(session, SqlSession).Session)
 
-        Catch nhe As NHibernateException
-            ' Only the message and inner exception survive; the NHibernateException itself is
+        Catch nhe As HibernateException
+            ' Only the message and inner exception survive; the HibernateException itself is
             ' not attached.
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
@@ -40,7 +40,7 @@ Public Class SqlRevisionStatus
             myCriterion = {New LikeExpression(ID_PROPERTY, id.ToString(), MatchMode.Exact)}
 
             myRevisionStatus = m_GenericNhbDao.GetForCriteria(CType(session, SqlSession).Session, myCriterion, myOrder)
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
         Return myRevisionStatus
@@ -55,7 +55,7 @@ Public Class SqlRevisionStatus
             Dim myCriteria As ICriterion() = {New LikeExpression(NAME_PROPERTY, name, MatchMode.Exact)}
 
             myRevisionStatusDescription = m_GenericNhbDao.GetForCriteria(CType(session, SqlSession).Session, myCriteria, myOrders)
-        Catch nhe As NHibernateException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
         Return myRevisionStatusDescription

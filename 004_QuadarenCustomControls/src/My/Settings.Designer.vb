@@ -43,6 +43,26 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=tcp:127.0.0.1,14330;Initial Catalog=PWD;User ID=usPWD;Password=stand-in")>  _
+        Public ReadOnly Property PWDConnectionString() As String
+            Get
+                Return CType(Me("PWDConnectionString"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=tcp:127.0.0.1,14330;Initial Catalog=PWD;User ID=usDEV;Password=stand-in")>  _
+        Public ReadOnly Property PWDDebugConnectionString() As String
+            Get
+                Return CType(Me("PWDDebugConnectionString"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -1,0 +1,3 @@
+Public Interface IProjectProposalNameDao
+    Function GetAllProjectProposalNames(ByVal session As ISessionDao) As IList(Of ProjectProposalName)
+End Interface

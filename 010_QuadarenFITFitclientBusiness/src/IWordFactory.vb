@@ -1,0 +1,3 @@
+Public Interface IWordFactory
+    ReadOnly Property Word() As IWordDao
+End Interface

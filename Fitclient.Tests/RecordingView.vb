@@ -1,0 +1,159 @@
+Imports CustomControls
+Imports Quadaren.FIT.Fitclient.Presenters
+
+''' <summary>
+''' A view that keeps what the presenters hand it: the items of each list, the holder shown
+''' last, the title and the admin flag.
+''' </summary>
+Friend Class RecordingView
+    Implements IViewFormMain, IViewFormOverview, IViewFormCategoryOverview, IViewFormCategoryEditor, IViewFormSubCategoryEditor,
+        IViewFormPartDescriptionOverview, IViewFormPartDescriptionEditor, IViewFormRoleOverview, IViewFormRoleEditor
+
+    Public ReadOnly Lists As New Dictionary(Of String, List(Of FourStateListViewItem))
+    Public Shown As Object
+    Public Title As String
+    Public AdminButtons As Boolean?
+    Private ReadOnly m_Panel As New Panel
+    Private ReadOnly m_ToolStrip As New ToolStrip
+
+    Public Function Texts(ByVal list As String) As List(Of String)
+        If Not Lists.ContainsKey(list) Then Return New List(Of String)
+        Return Lists(list).ConvertAll(Function(item) item.Text)
+    End Function
+
+    Public Function Item(ByVal list As String, ByVal text As String) As FourStateListViewItem
+        Return Lists(list).Find(Function(candidate) candidate.Text = text)
+    End Function
+
+    Private Sub Clear(ByVal list As String)
+        Lists(list) = New List(Of FourStateListViewItem)
+    End Sub
+
+    Private Sub Add(ByVal list As String, ByVal item As FourStateListViewItem)
+        If Not Lists.ContainsKey(list) Then Clear(list)
+        Lists(list).Add(item)
+    End Sub
+
+    Public Function GetMainPanel() As Panel Implements IForm.GetMainPanel
+        Return m_Panel
+    End Function
+    Public Function GetToolstrip() As ToolStrip Implements IForm.GetToolstrip
+        Return m_ToolStrip
+    End Function
+    Public Function GetChildPanel() As Panel Implements IChildView.GetChildPanel
+        Return m_Panel
+    End Function
+    Public Function GetText() As String Implements IChildView.GetText
+        Return "Overview"
+    End Function
+    Public Sub ShowChild() Implements IChildView.ShowChild
+    End Sub
+    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IChildView.UpdateTopLevel
+    End Sub
+
+    Public Sub UpdateText(ByVal value As String) Implements IViewFormMain.UpdateText
+        Title = value
+    End Sub
+    Public Sub SetApplicationVersion(ByVal version As String) Implements IViewFormMain.SetApplicationVersion
+    End Sub
+    Public Sub RefreshForm() Implements IViewFormMain.RefreshForm
+    End Sub
+    Public Sub CloseProjectEditor() Implements IViewFormMain.CloseProjectEditor
+    End Sub
+    Public Sub CreateProjectEditor(ByVal project As ProjectProposalRevision) Implements IViewFormMain.CreateProjectEditor
+        Shown = project
+    End Sub
+    Public Function GetProjectEditor() As IViewFormProjectEditor Implements IViewFormMain.GetProjectEditor
+        Return Nothing
+    End Function
+    Public Sub CloseCategories() Implements IViewFormMain.CloseCategories
+    End Sub
+    Public Sub CreateCategories() Implements IViewFormMain.CreateCategories
+    End Sub
+    Public Function GetCategories() As IViewFormCategory Implements IViewFormMain.GetCategories
+        Return Nothing
+    End Function
+    Public Sub ClosePartDescription() Implements IViewFormMain.ClosePartDescription
+    End Sub
+    Public Sub CreatePartDescription() Implements IViewFormMain.CreatePartDescription
+    End Sub
+    Public Function GetPartDescription() As IViewFormPartDescription Implements IViewFormMain.GetPartDescription
+        Return Nothing
+    End Function
+    Public Sub CloseRole() Implements IViewFormMain.CloseRole
+    End Sub
+    Public Sub CreateRole() Implements IViewFormMain.CreateRole
+    End Sub
+    Public Function GetRole() As IViewFormRole Implements IViewFormMain.GetRole
+        Return Nothing
+    End Function
+
+    Public Sub AdminFunction(ByVal enabled As Boolean) Implements IViewFormOverview.AdminFunction
+        AdminButtons = enabled
+    End Sub
+    Public Sub ClearExtendedListViewName() Implements IViewFormOverview.ClearExtendedListViewName
+        Clear("Name")
+    End Sub
+    Public Sub AddToExtendedListViewName(ByVal item As FourStateListViewItem) Implements IViewFormOverview.AddToExtendedListViewName
+        Add("Name", item)
+    End Sub
+    Public Sub ClearExtendedListViewRevision() Implements IViewFormOverview.ClearExtendedListViewRevision
+        Clear("Revision")
+    End Sub
+    Public Sub AddToExtendedListViewRevision(ByVal item As FourStateListViewItem) Implements IViewFormOverview.AddToExtendedListViewRevision
+        Add("Revision", item)
+    End Sub
+    Public Sub ClearExtendedListViewCategory() Implements IViewFormCategoryOverview.ClearExtendedListViewCategory
+        Clear("Category")
+    End Sub
+    Public Sub AddToExtendedListViewCategory(ByVal item As FourStateListViewItem) Implements IViewFormCategoryOverview.AddToExtendedListViewCategory
+        Add("Category", item)
+    End Sub
+    Public Sub ClearExtendedListViewSubCategory() Implements IViewFormCategoryOverview.ClearExtendedListViewSubCategory
+        Clear("SubCategory")
+    End Sub
+    Public Sub AddToExtendedListViewSubCategory(ByVal item As FourStateListViewItem) Implements IViewFormCategoryOverview.AddToExtendedListViewSubCategory
+        Add("SubCategory", item)
+    End Sub
+    Public Sub ClearExtendedListViewPartDescription() Implements IViewFormPartDescriptionOverview.ClearExtendedListViewPartDescription
+        Clear("PartDescription")
+    End Sub
+    Public Sub AddToExtendedListViewPartDescription(ByVal item As FourStateListViewItem) Implements IViewFormPartDescriptionOverview.AddToExtendedListViewPartDescription
+        Add("PartDescription", item)
+    End Sub
+    Public Sub ClearExtendedListViewRole() Implements IViewFormRoleOverview.ClearExtendedListViewRole
+        Clear("Role")
+    End Sub
+    Public Sub AddToExtendedListViewRole(ByVal item As FourStateListViewItem) Implements IViewFormRoleOverview.AddToExtendedListViewRole
+        Add("Role", item)
+    End Sub
+
+    Public Sub UpdateNames() Implements IViewFormOverview.UpdateNames
+    End Sub
+    Public Sub UpdateRevisions() Implements IViewFormOverview.UpdateRevisions
+    End Sub
+    Public Sub UpdateCategory() Implements IViewFormCategoryOverview.UpdateCategory
+    End Sub
+    Public Sub UpdateSubCategory() Implements IViewFormCategoryOverview.UpdateSubCategory
+    End Sub
+    Public Sub UpdatePartDescriptions() Implements IViewFormPartDescriptionOverview.UpdateView
+    End Sub
+    Public Sub UpdateRole() Implements IViewFormRoleOverview.UpdateRole
+    End Sub
+    Public Sub ResetView() Implements IViewFormCategoryEditor.ResetView, IViewFormSubCategoryEditor.ResetView,
+        IViewFormPartDescriptionEditor.ResetView, IViewFormRoleEditor.ResetView
+    End Sub
+    Public Sub UpdateView(ByVal holder As Category) Implements IViewFormCategoryEditor.UpdateView
+        Shown = holder
+    End Sub
+    Public Sub UpdateView(ByVal holder As SubCategory) Implements IViewFormSubCategoryEditor.UpdateView
+        Shown = holder
+    End Sub
+    Public Sub UpdateView(ByVal holder As FormDescription) Implements IViewFormPartDescriptionEditor.UpdateView
+        Shown = holder
+    End Sub
+    Public Sub UpdateView(ByVal holder As Role) Implements IViewFormRoleEditor.UpdateView
+        Shown = holder
+    End Sub
+
+End Class

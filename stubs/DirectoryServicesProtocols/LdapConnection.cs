@@ -1,0 +1,57 @@
+// Stand-in for System.DirectoryServices.Protocols under Mono, whose LdapConnection.Bind throws
+// NotImplementedException: only the members VerifyCredentials uses. Bind does a real LDAP
+// simple bind through Novell.Directory.Ldap (shipped with Mono) and throws if it is refused.
+using System.Net;
+
+namespace System.DirectoryServices.Protocols
+{
+    public enum AuthType
+    {
+        Basic = 1
+    }
+
+    public class LdapDirectoryIdentifier
+    {
+        // "server:port"; the port is 389 when left out.
+        public LdapDirectoryIdentifier(string server)
+        {
+            string[] parts = server.Split(':');
+            Server = parts[0];
+            Port = parts.Length > 1 ? int.Parse(parts[1]) : 389;
+        }
+
+        internal string Server { get; private set; }
+        internal int Port { get; private set; }
+    }
+
+    public class LdapConnection : IDisposable
+    {
+        readonly LdapDirectoryIdentifier identifier;
+        readonly Novell.Directory.Ldap.LdapConnection connection = new Novell.Directory.Ldap.LdapConnection();
+
+        public LdapConnection(LdapDirectoryIdentifier identifier)
+        {
+            this.identifier = identifier;
+        }
+
+        public NetworkCredential Credential { get; set; }
+
+        public AuthType AuthType { get; set; }
+
+        // Simple bind as Credential's user name (a DN) with its password; an LdapException
+        // (result code 49 for a wrong password) when the directory refuses it.
+        public void Bind()
+        {
+            connection.Connect(identifier.Server, identifier.Port);
+            connection.Bind(Novell.Directory.Ldap.LdapConnection.Ldap_V3, Credential.UserName, Credential.Password);
+        }
+
+        public void Dispose()
+        {
+            if (connection.Connected)
+            {
+                connection.Disconnect();
+            }
+        }
+    }
+}
