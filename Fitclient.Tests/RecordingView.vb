@@ -7,12 +7,15 @@ Imports Quadaren.FIT.Fitclient.Presenters
 ''' </summary>
 Friend Class RecordingView
     Implements IViewFormMain, IViewFormOverview, IViewFormCategoryOverview, IViewFormCategoryEditor, IViewFormSubCategoryEditor,
-        IViewFormPartDescriptionOverview, IViewFormPartDescriptionEditor, IViewFormRoleOverview, IViewFormRoleEditor
+        IViewFormPartDescriptionOverview, IViewFormPartDescriptionEditor, IViewFormRoleOverview, IViewFormRoleEditor,
+        IViewFormProjectEditor, IViewFormTiming_Team, IViewFormWorkPackageEditor, IViewFormMilestoneEditor, IViewFormTeamMemberEditor,
+        IViewProjectScreen1, IViewProjectScreen2, IViewProjectScreen3, IViewProjectScreenAuditor
 
     Public ReadOnly Lists As New Dictionary(Of String, List(Of FourStateListViewItem))
     Public Shown As Object
     Public Title As String
     Public AdminButtons As Boolean?
+    Public SaveAndCancelEnabled As Boolean?
     Private ReadOnly m_Panel As New Panel
     Private ReadOnly m_ToolStrip As New ToolStrip
 
@@ -64,7 +67,7 @@ Friend Class RecordingView
         Shown = project
     End Sub
     Public Function GetProjectEditor() As IViewFormProjectEditor Implements IViewFormMain.GetProjectEditor
-        Return Nothing
+        Return New RecordingView
     End Function
     Public Sub CloseCategories() Implements IViewFormMain.CloseCategories
     End Sub
@@ -138,7 +141,7 @@ Friend Class RecordingView
     End Sub
     Public Sub UpdatePartDescriptions() Implements IViewFormPartDescriptionOverview.UpdateView
     End Sub
-    Public Sub UpdateRole() Implements IViewFormRoleOverview.UpdateRole
+    Public Sub UpdateRole() Implements IViewFormRoleOverview.UpdateRole, IViewFormTeamMemberEditor.UpdateRole
     End Sub
     Public Sub ResetView() Implements IViewFormCategoryEditor.ResetView, IViewFormSubCategoryEditor.ResetView,
         IViewFormPartDescriptionEditor.ResetView, IViewFormRoleEditor.ResetView
@@ -154,6 +157,94 @@ Friend Class RecordingView
     End Sub
     Public Sub UpdateView(ByVal holder As Role) Implements IViewFormRoleEditor.UpdateView
         Shown = holder
+    End Sub
+    Public Sub UpdateView(ByVal holder As WorkPackage) Implements IViewFormWorkPackageEditor.UpdateView
+        Shown = holder
+    End Sub
+    Public Sub UpdateView(ByVal holder As Milestone) Implements IViewFormMilestoneEditor.UpdateView
+        Shown = holder
+    End Sub
+    Public Sub UpdateView(ByVal holder As TeamMember) Implements IViewFormTeamMemberEditor.UpdateView
+        Shown = holder
+    End Sub
+
+    Public Sub EnableToolStripButtonsSaveAndCancel(ByVal value As Boolean) Implements IViewFormProjectEditor.EnableToolStripButtonsSaveAndCancel
+        SaveAndCancelEnabled = value
+    End Sub
+    Public Sub UpdateLabelCurrentPage(ByVal value As String) Implements IViewFormProjectEditor.UpdateLabelCurrentPage
+    End Sub
+    Public Sub UpdateTextboxDescription(ByVal description As String) Implements IViewFormProjectEditor.UpdateTextboxDescription
+    End Sub
+    Public Sub UpdateWorkPackages() Implements IViewFormTiming_Team.UpdateWorkPackages
+    End Sub
+    Public Sub UpdateMileStones() Implements IViewFormTiming_Team.UpdateMileStones
+    End Sub
+    Public Sub UpdateTeamMembers() Implements IViewFormTiming_Team.UpdateTeamMembers
+    End Sub
+    Public Sub UpdateTimingAndTeam() Implements IViewFormTiming_Team.UpdateView
+    End Sub
+    Public Sub UpdateResposible() Implements IViewFormWorkPackageEditor.UpdateResposible
+    End Sub
+    Public Sub UpdateTeamMember() Implements IViewFormTeamMemberEditor.UpdateTeamMember
+    End Sub
+    Public Sub UpdateReportTo() Implements IViewFormTeamMemberEditor.UpdateReportTo
+    End Sub
+    Public Sub ClearListViewComboBoxResponsible() Implements IViewFormWorkPackageEditor.ClearListViewComboBoxResponsible
+        Clear("Responsible")
+    End Sub
+    Public Sub AddToListViewComboBoxResponsible(ByVal item As FourStateListViewItem) Implements IViewFormWorkPackageEditor.AddToListViewComboBoxResponsible
+        Add("Responsible", item)
+    End Sub
+    Public Sub ClearListViewComboBoxTeamMember() Implements IViewFormTeamMemberEditor.ClearListViewComboBoxTeamMember
+        Clear("TeamMember")
+    End Sub
+    Public Sub AddToListViewComboBoxTeamMember(ByVal items As IList(Of FourStateListViewItem)) Implements IViewFormTeamMemberEditor.AddToListViewComboBoxTeamMember
+        For Each item As FourStateListViewItem In items
+            Add("TeamMember", item)
+        Next
+    End Sub
+    Public Sub ClearListViewComboBoxReportTo() Implements IViewFormTeamMemberEditor.ClearListViewComboBoxReportTo
+        Clear("ReportTo")
+    End Sub
+    Public Sub AddToListViewComboBoxReportTo(ByVal items As IList(Of FourStateListViewItem)) Implements IViewFormTeamMemberEditor.AddToListViewComboBoxReportTo
+        For Each item As FourStateListViewItem In items
+            Add("ReportTo", item)
+        Next
+    End Sub
+    Public Sub ClearListViewComboBoxRole() Implements IViewFormTeamMemberEditor.ClearListViewComboBoxRole
+        Clear("Role")
+    End Sub
+    Public Sub AddToListViewComboBoxRole(ByVal item As FourStateListViewItem) Implements IViewFormTeamMemberEditor.AddToListViewComboBoxRole
+        Add("Role", item)
+    End Sub
+
+    Public Function GetName() As String Implements IViewFormProjectEditorChild.GetName
+        Return "FormProjectScreen1"
+    End Function
+    Public Sub UpdateView(ByVal holder As ProjectProposalRevision) Implements IViewProjectScreen1.UpdateView, IViewProjectScreen2.UpdateView,
+        IViewProjectScreen3.UpdateView, IViewProjectScreenAuditor.UpdateView
+        Shown = holder
+    End Sub
+    Public Sub UpdateCreator(ByVal creator As Creator) Implements IViewProjectScreen1.UpdateCreator
+    End Sub
+    Public Sub UpdatePickList() Implements IViewProjectScreen1.UpdateCatagory, IViewProjectScreen1.UpdateSubCatagory, IViewProjectScreen1.UpdateAuditor,
+        IViewProjectScreen1.UpdateSponsor, IViewProjectScreen1.UpdatePusher, IViewProjectScreen1.UpdateCoordinator,
+        IViewProjectScreen1.UpdateRevisionStatus, IViewProjectScreenAuditor.UpdateRevisionStatus
+    End Sub
+    Public Sub ClearPickList() Implements IViewProjectScreen1.ClearListViewComboBoxAuditor, IViewProjectScreen1.ClearListViewComboBoxCategory,
+        IViewProjectScreen1.ClearListViewComboBoxSubCategory, IViewProjectScreen1.ClearListViewComboBoxSponsor, IViewProjectScreen1.ClearListViewComboBoxPusher,
+        IViewProjectScreen1.ClearListViewComboBoxCoordinator, IViewProjectScreen1.ClearListViewComboBoxRevisionStatus
+        Clear("PickList")
+    End Sub
+    Public Sub AddToPickList(ByVal item As FourStateListViewItem) Implements IViewProjectScreen1.AddToListViewComboBoxCategory, IViewProjectScreen1.AddToListViewComboBoxRevisionStatus
+        Add("PickList", item)
+    End Sub
+    Public Sub AddToPickList(ByVal items As IList(Of FourStateListViewItem)) Implements IViewProjectScreen1.AddToListViewComboBoxAuditor,
+        IViewProjectScreen1.AddToListViewComboBoxSubCategory, IViewProjectScreen1.AddToListViewComboBoxSponsor, IViewProjectScreen1.AddToListViewComboBoxPusher,
+        IViewProjectScreen1.AddToListViewComboBoxCoordinator
+        For Each item As FourStateListViewItem In items
+            Add("PickList", item)
+        Next
     End Sub
 
 End Class

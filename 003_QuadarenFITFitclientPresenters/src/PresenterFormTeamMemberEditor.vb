@@ -103,9 +103,15 @@ Public Class PresenterFormTeamMemberEditor
     Public Sub RequestAllTeamMembersForReportTo()
         Try
             CurrentView.ClearListViewComboBoxReportTo()
-            ' The report-to combo is filled from the same employee rows as the team member
-            ' combo.
-            CurrentView.AddToListViewComboBoxReportTo(GetFourStateListViewItemsForEmployees())
+            ' The report-to combo lists the revision's team members: Text is the name and Tag
+            ' the team member id, which UpdateReportTo looks up.
+            Dim teamMembers As New List(Of CustomControls.FourStateListViewItem)
+            For Each teamMember As TeamMember In TaskProjectProposalRevision.Instance.GetAllTeamMembers
+                Dim listViewItem As New CustomControls.FourStateListViewItem(teamMember.EmployeeName)
+                listViewItem.Tag = teamMember.Id
+                teamMembers.Add(listViewItem)
+            Next
+            CurrentView.AddToListViewComboBoxReportTo(teamMembers)
             CurrentView.UpdateReportTo()
         Catch exception As Exception
             Throw New Exception(exception.Message, exception.InnerException)
@@ -216,6 +222,7 @@ Public Class PresenterFormTeamMemberEditor
         If Not employees Is Nothing Then
             For Each employee As Employee In employees
                 Dim listViewItem As New CustomControls.FourStateListViewItem
+                listViewItem.Text = employee.EmployeeId
                 listViewItem.SubItems.Add(New ListViewItem.ListViewSubItem(listViewItem, employee.ToString))
                 listViewItem.SubItems.Add(New ListViewItem.ListViewSubItem(listViewItem, employee.Department))
                 listViewItem.SubItems.Add(New ListViewItem.ListViewSubItem(listViewItem, employee.SubDepartment))

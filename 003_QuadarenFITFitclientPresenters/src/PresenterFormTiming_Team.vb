@@ -147,6 +147,14 @@ Public Class PresenterFormTiming_Team
         End Try
     End Sub
 
+    Public Sub RemoveMilestone(ByVal id As Integer)
+        Try
+            TaskProjectProposalRevision.Instance.RemoveMilestone(SelectedWorkPackageId, id)
+        Catch exception As Exception
+            ThrowException(exception)
+        End Try
+    End Sub
+
     Public Sub RemoveTeamMember(ByVal id As Integer)
         Try
             TaskProjectProposalRevision.Instance.RemoveTeamMember(id)

@@ -66,6 +66,20 @@ Public Class FormTiming_Team
     Private Sub ToolStripButtonAddMilestone_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonAddMilestone.Click
         OpenMilestoneEditor(0)
     End Sub
+
+    Private Sub ToolStripButtonRemoveMilestone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonRemoveMilestone.Click
+        Try
+            Dim listViewItem As ListViewItem = Me.ListViewMilestones.GetItemAt(Me.MouseLocationMilestone.X, Me.MouseLocationMilestone.Y)
+            If listViewItem IsNot Nothing Then
+                If System.Windows.Forms.MessageBox.Show("Remove selected data?", "Question", System.Windows.Forms.MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.Yes Then
+                    Me.Presenter.RemoveMilestone(Convert.ToInt32(listViewItem.Tag))
+                    Me.Presenter.RequestMilestonesForWorkPackage(Me.Presenter.SelectedWorkPackageId)
+                End If
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
+    End Sub
     Private Sub ToolStripButtonAddTeamMember_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonAddTeamMember.Click
         OpenTeamMemberEditor(0)
     End Sub
