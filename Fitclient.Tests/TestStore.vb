@@ -19,6 +19,7 @@ Friend Module TestStore
 
     Public Sub Reset()
         Repository.DaoFactory = Factory
+        SmtpListener.Start()
         Execute("TRUNCATE employee, privileges, category, sub_category, role, form_description, project_proposal_name, " &
                 "revision_status_line, project_proposal_revision, work_package, milestone, team_member RESTART IDENTITY CASCADE;" &
                 "INSERT INTO employee VALUES ('01234', 'Ann Creator', 'IT', 'Apps', 'ann@example.org', NULL), " &

@@ -25,11 +25,11 @@ Partial Class FormCategoryOverview
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormCategoryOverview))
         Me.PanelMain = New System.Windows.Forms.Panel()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
-        Me.ListViewCategory = New CustomControls.ExtendedListView()
+        Me.ListViewCategory = New Global.CustomControls.ExtendedListView()
         Me.ToolStripCategory = New System.Windows.Forms.ToolStrip()
         Me.ToolStripButtonAddCategory = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonRemoveCategory = New System.Windows.Forms.ToolStripButton()
-        Me.ListViewSubCategory = New CustomControls.ExtendedListView()
+        Me.ListViewSubCategory = New Global.CustomControls.ExtendedListView()
         Me.ToolStripSubCategory = New System.Windows.Forms.ToolStrip()
         Me.ToolStripButtonAddSubCategory = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonRemoveSubCategory = New System.Windows.Forms.ToolStripButton()
@@ -209,8 +209,8 @@ Partial Class FormCategoryOverview
     Friend WithEvents ToolStripSubCategory As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButtonAddSubCategory As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButtonRemoveSubCategory As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ListViewCategory As CustomControls.ExtendedListView
-    Friend WithEvents ListViewSubCategory As CustomControls.ExtendedListView
+    Friend WithEvents ListViewCategory As Global.CustomControls.ExtendedListView
+    Friend WithEvents ListViewSubCategory As Global.CustomControls.ExtendedListView
     Friend WithEvents ToolStripMain As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButtonClose As System.Windows.Forms.ToolStripButton
 End Class

@@ -154,24 +154,24 @@ Public Class FormCategoryOverview
 
     Private Property CacheComparator As ExtendedListviewComparator
 
-    Public Function GetChildPanel() As System.Windows.Forms.Panel Implements IViewForm.GetChildPanel
+    Public Function GetChildPanel() As System.Windows.Forms.Panel Implements IChildView.GetChildPanel
         ' This screen hosts no child panel.
         Return Nothing
     End Function
 
-    Public Function GetMainPanel() As System.Windows.Forms.Panel Implements IViewForm.GetMainPanel
+    Public Function GetMainPanel() As System.Windows.Forms.Panel Implements IChildView.GetMainPanel
         Return PanelMain
     End Function
 
-    Public Function GetText() As String Implements IViewForm.GetText
+    Public Function GetText() As String Implements IChildView.GetText
         Return SCREEN_NAME
     End Function
 
-    Public Function GetToolstrip() As System.Windows.Forms.ToolStrip Implements IViewForm.GetToolstrip
+    Public Function GetToolstrip() As System.Windows.Forms.ToolStrip Implements IChildView.GetToolstrip
         Return ToolStripMain
     End Function
 
-    Public Sub ShowChild() Implements IViewForm.ShowChild
+    Public Sub ShowChild() Implements IChildView.ShowChild
         Try
             Presenter.RequestAllCategories()
             ' Subcategories load only while a category is still selected.
@@ -184,7 +184,7 @@ Public Class FormCategoryOverview
         End Try
     End Sub
 
-    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IViewForm.UpdateTopLevel
+    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IChildView.UpdateTopLevel
         Me.SetTopLevel(value)
     End Sub
 

@@ -25,10 +25,10 @@ Partial Class FormOverview
         Me.components = New System.ComponentModel.Container
         Me.PanelMain = New System.Windows.Forms.Panel
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer
-        Me.ListViewName = New CustomControls.ExtendedListView
+        Me.ListViewName = New Global.CustomControls.ExtendedListView
         Me.ContextMenuStripRevision = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ToolStripMenuItemNewRevision = New System.Windows.Forms.ToolStripMenuItem
-        Me.ListViewRevision = New CustomControls.ExtendedListView
+        Me.ListViewRevision = New Global.CustomControls.ExtendedListView
         Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeader3 = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeader4 = New System.Windows.Forms.ColumnHeader
@@ -87,7 +87,7 @@ Partial Class FormOverview
         Me.ListViewName.Location = New System.Drawing.Point(0, 0)
         Me.ListViewName.MultiSelect = False
         Me.ListViewName.Name = "ListViewName"
-        Me.ListViewName.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewName.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewName.Size = New System.Drawing.Size(493, 113)
         Me.ListViewName.TabIndex = 0
         Me.ListViewName.UseCompatibleStateImageBehavior = False
@@ -119,7 +119,7 @@ Partial Class FormOverview
         Me.ListViewRevision.Location = New System.Drawing.Point(0, 0)
         Me.ListViewRevision.MultiSelect = False
         Me.ListViewRevision.Name = "ListViewRevision"
-        Me.ListViewRevision.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewRevision.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewRevision.Size = New System.Drawing.Size(493, 124)
         Me.ListViewRevision.TabIndex = 1
         Me.ListViewRevision.UseCompatibleStateImageBehavior = False
@@ -220,9 +220,9 @@ Partial Class FormOverview
     Friend WithEvents ToolStripButtonCategories As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButtonPartDescription As System.Windows.Forms.ToolStripButton
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
-    Friend WithEvents ListViewName As CustomControls.ExtendedListView
+    Friend WithEvents ListViewName As Global.CustomControls.ExtendedListView
     Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents ListViewRevision As CustomControls.ExtendedListView
+    Friend WithEvents ListViewRevision As Global.CustomControls.ExtendedListView
     Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ContextMenuStripRevision As System.Windows.Forms.ContextMenuStrip

@@ -117,7 +117,7 @@ Public Class FormOverview
     ''' In virtual mode the list holds no items of its own. Sorting the cache and invalidating makes
     ''' the control fetch rows again in the new order.
     ''' </summary>
-    Private Sub SortListViewName(ByVal sender As Object, ByVal e As CustomControls.SortVirtualExtendedListviewEventArgs) Handles ListViewName.SortVirtualExtendedListview
+    Private Sub SortListViewName(ByVal sender As Object, ByVal e As Global.CustomControls.SortVirtualExtendedListviewEventArgs) Handles ListViewName.SortVirtualExtendedListview
         CacheComparator.Order = e.Order
         CacheComparator.ColumnIndex = e.ColumnIndex
         ListViewName.VirtualModeCache.Sort(CacheComparator)
@@ -226,7 +226,7 @@ Public Class FormOverview
     Public Sub ClearExtendedListViewName() Implements IViewFormOverview.ClearExtendedListViewName
         ListViewName.VirtualModeCache.Clear()
     End Sub
-    Public Sub AddToExtendedListViewName(ByVal fourStateListViewItem As CustomControls.FourStateListViewItem) Implements IViewFormOverview.AddToExtendedListViewName
+    Public Sub AddToExtendedListViewName(ByVal fourStateListViewItem As Global.CustomControls.FourStateListViewItem) Implements IViewFormOverview.AddToExtendedListViewName
         ListViewName.VirtualModeCache.Add(fourStateListViewItem)
     End Sub
 
@@ -234,7 +234,7 @@ Public Class FormOverview
         ListViewRevision.VirtualModeCache.Clear()
     End Sub
 
-    Public Sub AddToExtendedListViewRevision(ByVal fourStateListViewItem As CustomControls.FourStateListViewItem) Implements IViewFormOverview.AddToExtendedListViewRevision
+    Public Sub AddToExtendedListViewRevision(ByVal fourStateListViewItem As Global.CustomControls.FourStateListViewItem) Implements IViewFormOverview.AddToExtendedListViewRevision
         ListViewRevision.VirtualModeCache.Add(fourStateListViewItem)
     End Sub
 #End Region

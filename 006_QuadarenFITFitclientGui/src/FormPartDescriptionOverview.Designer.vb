@@ -25,7 +25,7 @@ Partial Class FormPartDescriptionOverview
         Me.ToolStripMain = New System.Windows.Forms.ToolStrip
         Me.ToolStripButtonClose = New System.Windows.Forms.ToolStripButton
         Me.PanelMain = New System.Windows.Forms.Panel
-        Me.ListViewPartDescription = New Quadaren.FIT.Fitclient.Gui.CustomControls.ExtendedListView
+        Me.ListViewPartDescription = New Global.CustomControls.ExtendedListView
         Me.ColumnHeaderFormName = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeaderDescrption = New System.Windows.Forms.ColumnHeader
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
@@ -145,7 +145,7 @@ Partial Class FormPartDescriptionOverview
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButtonAdd As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButtonRemove As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ListViewPartDescription As CustomControls.ExtendedListView
+    Friend WithEvents ListViewPartDescription As Global.CustomControls.ExtendedListView
     Friend WithEvents ColumnHeaderFormName As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeaderDescrption As System.Windows.Forms.ColumnHeader
 End Class

@@ -256,7 +256,7 @@ Public Class FormPartDescriptionOverview
     ''' <summary>
     ''' Rows go into the cache only; redrawing happens in UpdateView.
     ''' </summary>
-    Public Sub AddToExtendedListViewPartDescription(ByVal fourStateListViewItem As CustomControls.FourStateListViewItem) Implements Presenters.IViewFormPartDescriptionOverview.AddToExtendedListViewPartDescription
+    Public Sub AddToExtendedListViewPartDescription(ByVal fourStateListViewItem As Global.CustomControls.FourStateListViewItem) Implements Presenters.IViewFormPartDescriptionOverview.AddToExtendedListViewPartDescription
         Me.ListViewPartDescription.VirtualModeCache.Add(fourStateListViewItem)
     End Sub
 End Class

@@ -25,12 +25,12 @@ Partial Class FormProjectScreen1
         Me.PanelFormProjectScreen1 = New System.Windows.Forms.Panel
         Me.Label12 = New System.Windows.Forms.Label
         Me.LabelAuditor = New System.Windows.Forms.Label
-        Me.ListViewComboBoxAuditor = New CustomControls.ListViewComboBox
+        Me.ListViewComboBoxAuditor = New Global.CustomControls.ListViewComboBox
         Me.ColumnHeader10 = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeader11 = New System.Windows.Forms.ColumnHeader
         Me.LabelRevisionNumber = New System.Windows.Forms.Label
         Me.Label11 = New System.Windows.Forms.Label
-        Me.ListViewComboBoxRevisionStatus = New CustomControls.ListViewComboBox
+        Me.ListViewComboBoxRevisionStatus = New Global.CustomControls.ListViewComboBox
         Me.ColumnHeader14 = New System.Windows.Forms.ColumnHeader
         Me.Label10 = New System.Windows.Forms.Label
         Me.LabelCreatorID = New System.Windows.Forms.Label
@@ -38,18 +38,18 @@ Partial Class FormProjectScreen1
         Me.LabelPusher = New System.Windows.Forms.Label
         Me.LabelSponsor = New System.Windows.Forms.Label
         Me.LabelCreator = New System.Windows.Forms.Label
-        Me.ListViewComboBoxCoordinator = New CustomControls.ListViewComboBox
+        Me.ListViewComboBoxCoordinator = New Global.CustomControls.ListViewComboBox
         Me.ColumnHeader8 = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeader9 = New System.Windows.Forms.ColumnHeader
-        Me.ListViewComboBoxPusher = New CustomControls.ListViewComboBox
+        Me.ListViewComboBoxPusher = New Global.CustomControls.ListViewComboBox
         Me.ColumnHeader6 = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeader7 = New System.Windows.Forms.ColumnHeader
-        Me.ListViewComboBoxSponsor = New CustomControls.ListViewComboBox
+        Me.ListViewComboBoxSponsor = New Global.CustomControls.ListViewComboBox
         Me.ColumnHeader4 = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeader5 = New System.Windows.Forms.ColumnHeader
-        Me.ListViewComboBoxSubCategory = New CustomControls.ListViewComboBox
+        Me.ListViewComboBoxSubCategory = New Global.CustomControls.ListViewComboBox
         Me.ColumnHeader13 = New System.Windows.Forms.ColumnHeader
-        Me.ListViewComboBoxCategory = New CustomControls.ListViewComboBox
+        Me.ListViewComboBoxCategory = New Global.CustomControls.ListViewComboBox
         Me.ColumnHeader12 = New System.Windows.Forms.ColumnHeader
         Me.RichTextBoxDescription = New System.Windows.Forms.RichTextBox
         Me.TextBoxBudget = New System.Windows.Forms.TextBox
@@ -136,7 +136,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxAuditor.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxAuditor.ListView.MultiSelect = False
         Me.ListViewComboBoxAuditor.ListView.Name = ""
-        Me.ListViewComboBoxAuditor.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewComboBoxAuditor.ListView.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxAuditor.ListView.Size = New System.Drawing.Size(300, 200)
         Me.ListViewComboBoxAuditor.ListView.TabIndex = 0
         Me.ListViewComboBoxAuditor.ListView.View = System.Windows.Forms.View.Details
@@ -185,7 +185,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxRevisionStatus.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxRevisionStatus.ListView.MultiSelect = False
         Me.ListViewComboBoxRevisionStatus.ListView.Name = ""
-        Me.ListViewComboBoxRevisionStatus.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewComboBoxRevisionStatus.ListView.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxRevisionStatus.ListView.Size = New System.Drawing.Size(121, 200)
         Me.ListViewComboBoxRevisionStatus.ListView.TabIndex = 0
         Me.ListViewComboBoxRevisionStatus.ListView.View = System.Windows.Forms.View.Details
@@ -265,7 +265,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxCoordinator.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxCoordinator.ListView.MultiSelect = False
         Me.ListViewComboBoxCoordinator.ListView.Name = ""
-        Me.ListViewComboBoxCoordinator.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewComboBoxCoordinator.ListView.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxCoordinator.ListView.Size = New System.Drawing.Size(300, 200)
         Me.ListViewComboBoxCoordinator.ListView.TabIndex = 0
         Me.ListViewComboBoxCoordinator.ListView.View = System.Windows.Forms.View.Details
@@ -295,7 +295,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxPusher.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxPusher.ListView.MultiSelect = False
         Me.ListViewComboBoxPusher.ListView.Name = ""
-        Me.ListViewComboBoxPusher.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewComboBoxPusher.ListView.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxPusher.ListView.Size = New System.Drawing.Size(300, 200)
         Me.ListViewComboBoxPusher.ListView.TabIndex = 0
         Me.ListViewComboBoxPusher.ListView.View = System.Windows.Forms.View.Details
@@ -325,7 +325,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxSponsor.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxSponsor.ListView.MultiSelect = False
         Me.ListViewComboBoxSponsor.ListView.Name = ""
-        Me.ListViewComboBoxSponsor.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewComboBoxSponsor.ListView.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxSponsor.ListView.Size = New System.Drawing.Size(300, 200)
         Me.ListViewComboBoxSponsor.ListView.TabIndex = 0
         Me.ListViewComboBoxSponsor.ListView.View = System.Windows.Forms.View.Details
@@ -356,7 +356,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxSubCategory.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxSubCategory.ListView.MultiSelect = False
         Me.ListViewComboBoxSubCategory.ListView.Name = ""
-        Me.ListViewComboBoxSubCategory.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewComboBoxSubCategory.ListView.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxSubCategory.ListView.Size = New System.Drawing.Size(121, 200)
         Me.ListViewComboBoxSubCategory.ListView.TabIndex = 0
         Me.ListViewComboBoxSubCategory.ListView.View = System.Windows.Forms.View.Details
@@ -383,7 +383,7 @@ Partial Class FormProjectScreen1
         Me.ListViewComboBoxCategory.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxCategory.ListView.MultiSelect = False
         Me.ListViewComboBoxCategory.ListView.Name = ""
-        Me.ListViewComboBoxCategory.ListView.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewComboBoxCategory.ListView.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxCategory.ListView.Size = New System.Drawing.Size(121, 200)
         Me.ListViewComboBoxCategory.ListView.TabIndex = 0
         Me.ListViewComboBoxCategory.ListView.View = System.Windows.Forms.View.Details
@@ -540,11 +540,11 @@ Partial Class FormProjectScreen1
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents RichTextBoxDescription As System.Windows.Forms.RichTextBox
     Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents ListViewComboBoxSubCategory As CustomControls.ListViewComboBox
-    Friend WithEvents ListViewComboBoxCategory As CustomControls.ListViewComboBox
-    Friend WithEvents ListViewComboBoxCoordinator As CustomControls.ListViewComboBox
-    Friend WithEvents ListViewComboBoxPusher As CustomControls.ListViewComboBox
-    Friend WithEvents ListViewComboBoxSponsor As CustomControls.ListViewComboBox
+    Friend WithEvents ListViewComboBoxSubCategory As Global.CustomControls.ListViewComboBox
+    Friend WithEvents ListViewComboBoxCategory As Global.CustomControls.ListViewComboBox
+    Friend WithEvents ListViewComboBoxCoordinator As Global.CustomControls.ListViewComboBox
+    Friend WithEvents ListViewComboBoxPusher As Global.CustomControls.ListViewComboBox
+    Friend WithEvents ListViewComboBoxSponsor As Global.CustomControls.ListViewComboBox
     Friend WithEvents LabelCoordinator As System.Windows.Forms.Label
     Friend WithEvents LabelPusher As System.Windows.Forms.Label
     Friend WithEvents LabelSponsor As System.Windows.Forms.Label
@@ -560,11 +560,11 @@ Partial Class FormProjectScreen1
     Friend WithEvents LabelCreatorID As System.Windows.Forms.Label
     Friend WithEvents LabelRevisionNumber As System.Windows.Forms.Label
     Friend WithEvents Label11 As System.Windows.Forms.Label
-    Friend WithEvents ListViewComboBoxRevisionStatus As CustomControls.ListViewComboBox
+    Friend WithEvents ListViewComboBoxRevisionStatus As Global.CustomControls.ListViewComboBox
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents LabelAuditor As System.Windows.Forms.Label
-    Friend WithEvents ListViewComboBoxAuditor As CustomControls.ListViewComboBox
+    Friend WithEvents ListViewComboBoxAuditor As Global.CustomControls.ListViewComboBox
     Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader11 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader12 As System.Windows.Forms.ColumnHeader

@@ -307,14 +307,14 @@ Public Class FormProjectScreen1
         End Set
     End Property
 
-    Public Function GetMainPanel() As System.Windows.Forms.Panel Implements IViewBase.GetMainPanel
+    Public Function GetMainPanel() As System.Windows.Forms.Panel Implements IChildView.GetMainPanel
         Return PanelFormProjectScreen1
     End Function
 
     ''' <summary>
     ''' This screen has no toolstrip, so Nothing is returned.
     ''' </summary>
-    Public Function GetToolstrip() As System.Windows.Forms.ToolStrip Implements IViewBase.GetToolstrip
+    Public Function GetToolstrip() As System.Windows.Forms.ToolStrip Implements IChildView.GetToolstrip
         Return Nothing
     End Function
 
@@ -322,7 +322,7 @@ Public Class FormProjectScreen1
     ''' A form must not be top-level to be placed inside another control, which is how the
     ''' panel-based host can embed it.
     ''' </summary>
-    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IViewBase.UpdateTopLevel
+    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IChildView.UpdateTopLevel
         Me.SetTopLevel(value)
     End Sub
 
@@ -331,7 +331,7 @@ Public Class FormProjectScreen1
     ''' The form is shown before the presenter is told about the view change and asked for the
     ''' selection.
     ''' </summary>
-    Public Sub ShowChild() Implements IViewBase.ShowChild
+    Public Sub ShowChild() Implements IChildView.ShowChild
         Try
             Me.Show()
             Presenter.SendChangedViewEvent()
@@ -344,14 +344,14 @@ Public Class FormProjectScreen1
     ''' <summary>
     ''' This screen has no child panel, so Nothing is returned.
     ''' </summary>
-    Public Function GetChildPanel() As System.Windows.Forms.Panel Implements IViewBase.GetChildPanel
+    Public Function GetChildPanel() As System.Windows.Forms.Panel Implements IChildView.GetChildPanel
         Return Nothing
     End Function
 
     ''' <summary>
     ''' The screen's caption text.
     ''' </summary>
-    Public Function GetText() As String Implements IViewBase.GetText
+    Public Function GetText() As String Implements IChildView.GetText
         Return SCREEN_NAME
     End Function
 
@@ -482,7 +482,7 @@ Public Class FormProjectScreen1
         ListViewComboBoxAuditor.ListView.VirtualModeCache.Clear()
     End Sub
 
-    Public Sub AddToListViewComboBoxAuditor(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of CustomControls.FourStateListViewItem)) Implements IViewProjectScreen1.AddToListViewComboBoxAuditor
+    Public Sub AddToListViewComboBoxAuditor(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of Global.CustomControls.FourStateListViewItem)) Implements IViewProjectScreen1.AddToListViewComboBoxAuditor
         ListViewComboBoxAuditor.ListView.VirtualModeCache.AddRange(fourStateListViewItems)
     End Sub
     Public Sub ClearListViewComboBoxCategory() Implements IViewProjectScreen1.ClearListViewComboBoxCategory
@@ -504,7 +504,7 @@ Public Class FormProjectScreen1
     ''' <summary>
     ''' AddRange appends the whole batch after any items already cached.
     ''' </summary>
-    Public Sub AddToListViewComboBoxSubCategory(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of CustomControls.FourStateListViewItem)) Implements IViewProjectScreen1.AddToListViewComboBoxSubCategory
+    Public Sub AddToListViewComboBoxSubCategory(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of Global.CustomControls.FourStateListViewItem)) Implements IViewProjectScreen1.AddToListViewComboBoxSubCategory
         ListViewComboBoxSubCategory.ListView.VirtualModeCache.AddRange(fourStateListViewItems)
     End Sub
 
@@ -512,7 +512,7 @@ Public Class FormProjectScreen1
         ListViewComboBoxCoordinator.ListView.VirtualModeCache.Clear()
     End Sub
 
-    Public Sub AddToListViewComboBoxCoordinator(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of CustomControls.FourStateListViewItem)) Implements IViewProjectScreen1.AddToListViewComboBoxCoordinator
+    Public Sub AddToListViewComboBoxCoordinator(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of Global.CustomControls.FourStateListViewItem)) Implements IViewProjectScreen1.AddToListViewComboBoxCoordinator
         ListViewComboBoxCoordinator.ListView.VirtualModeCache.AddRange(fourStateListViewItems)
     End Sub
 
@@ -521,7 +521,7 @@ Public Class FormProjectScreen1
         ListViewComboBoxPusher.ListView.VirtualModeCache.Clear()
     End Sub
 
-    Public Sub AddToListViewComboBoxPusher(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of CustomControls.FourStateListViewItem)) Implements IViewProjectScreen1.AddToListViewComboBoxPusher
+    Public Sub AddToListViewComboBoxPusher(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of Global.CustomControls.FourStateListViewItem)) Implements IViewProjectScreen1.AddToListViewComboBoxPusher
         ListViewComboBoxPusher.ListView.VirtualModeCache.AddRange(fourStateListViewItems)
     End Sub
 
@@ -540,7 +540,7 @@ Public Class FormProjectScreen1
         ListViewComboBoxSponsor.ListView.VirtualModeCache.Clear()
     End Sub
 
-    Public Sub AddToListViewComboBoxSponsor(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of CustomControls.FourStateListViewItem)) Implements IViewProjectScreen1.AddToListViewComboBoxSponsor
+    Public Sub AddToListViewComboBoxSponsor(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of Global.CustomControls.FourStateListViewItem)) Implements IViewProjectScreen1.AddToListViewComboBoxSponsor
         ListViewComboBoxSponsor.ListView.VirtualModeCache.AddRange(fourStateListViewItems)
     End Sub
 

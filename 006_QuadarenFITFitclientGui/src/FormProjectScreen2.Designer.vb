@@ -23,19 +23,19 @@ Partial Class FormProjectScreen2
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.PanelFormProjectScreen2 = New System.Windows.Forms.Panel
-        Me.TabControl1 = New CustomControls.ExtendedTabControl
-        Me.TabPage1 = New CustomControls.ExtendedTabPage
-        Me.ExtendedRichTextBoxWhy = New CustomControls.ExtendedRichTextBox
-        Me.TabPage2 = New CustomControls.ExtendedTabPage
-        Me.TabControl2 = New CustomControls.ExtendedTabControl
-        Me.TabPage3 = New CustomControls.ExtendedTabPage
-        Me.ExtendedRichTextBoxInclude = New CustomControls.ExtendedRichTextBox
-        Me.TabPage4 = New CustomControls.ExtendedTabPage
-        Me.ExtendedRichTextBoxExclude = New CustomControls.ExtendedRichTextBox
-        Me.TabPage5 = New CustomControls.ExtendedTabPage
-        Me.ExtendedRichTextBoxAsIs = New CustomControls.ExtendedRichTextBox
-        Me.TabPage6 = New CustomControls.ExtendedTabPage
-        Me.ExtendedRichTextBoxToBe = New CustomControls.ExtendedRichTextBox
+        Me.TabControl1 = New Global.CustomControls.ExtendedTabControl
+        Me.TabPage1 = New Global.CustomControls.ExtendedTabPage
+        Me.ExtendedRichTextBoxWhy = New Global.CustomControls.ExtendedRichTextBox
+        Me.TabPage2 = New Global.CustomControls.ExtendedTabPage
+        Me.TabControl2 = New Global.CustomControls.ExtendedTabControl
+        Me.TabPage3 = New Global.CustomControls.ExtendedTabPage
+        Me.ExtendedRichTextBoxInclude = New Global.CustomControls.ExtendedRichTextBox
+        Me.TabPage4 = New Global.CustomControls.ExtendedTabPage
+        Me.ExtendedRichTextBoxExclude = New Global.CustomControls.ExtendedRichTextBox
+        Me.TabPage5 = New Global.CustomControls.ExtendedTabPage
+        Me.ExtendedRichTextBoxAsIs = New Global.CustomControls.ExtendedRichTextBox
+        Me.TabPage6 = New Global.CustomControls.ExtendedTabPage
+        Me.ExtendedRichTextBoxToBe = New Global.CustomControls.ExtendedRichTextBox
         Me.PanelFormProjectScreen2.SuspendLayout()
         Me.TabControl1.SuspendLayout()
         Me.TabPage1.Items.SuspendLayout()
@@ -268,17 +268,17 @@ Partial Class FormProjectScreen2
 
     End Sub
     Friend WithEvents PanelFormProjectScreen2 As System.Windows.Forms.Panel
-    Friend WithEvents TabControl1 As CustomControls.ExtendedTabControl
-    Friend WithEvents TabPage1 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabPage2 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabControl2 As CustomControls.ExtendedTabControl
-    Friend WithEvents TabPage3 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabPage4 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabPage5 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabPage6 As CustomControls.ExtendedTabPage
-    Friend WithEvents ExtendedRichTextBoxWhy As CustomControls.ExtendedRichTextBox
-    Friend WithEvents ExtendedRichTextBoxInclude As CustomControls.ExtendedRichTextBox
-    Friend WithEvents ExtendedRichTextBoxExclude As CustomControls.ExtendedRichTextBox
-    Friend WithEvents ExtendedRichTextBoxAsIs As CustomControls.ExtendedRichTextBox
-    Friend WithEvents ExtendedRichTextBoxToBe As CustomControls.ExtendedRichTextBox
+    Friend WithEvents TabControl1 As Global.CustomControls.ExtendedTabControl
+    Friend WithEvents TabPage1 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabPage2 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabControl2 As Global.CustomControls.ExtendedTabControl
+    Friend WithEvents TabPage3 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabPage4 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabPage5 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabPage6 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents ExtendedRichTextBoxWhy As Global.CustomControls.ExtendedRichTextBox
+    Friend WithEvents ExtendedRichTextBoxInclude As Global.CustomControls.ExtendedRichTextBox
+    Friend WithEvents ExtendedRichTextBoxExclude As Global.CustomControls.ExtendedRichTextBox
+    Friend WithEvents ExtendedRichTextBoxAsIs As Global.CustomControls.ExtendedRichTextBox
+    Friend WithEvents ExtendedRichTextBoxToBe As Global.CustomControls.ExtendedRichTextBox
 End Class

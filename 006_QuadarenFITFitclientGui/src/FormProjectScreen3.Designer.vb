@@ -23,17 +23,17 @@ Partial Class FormProjectScreen3
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.PanelFormProjectScreen3 = New System.Windows.Forms.Panel
-        Me.TabControl1 = New CustomControls.ExtendedTabControl
-        Me.TabPage1 = New CustomControls.ExtendedTabPage
-        Me.ExtendedRichTextBoxObjectifs = New CustomControls.ExtendedRichTextBox
-        Me.TabPage2 = New CustomControls.ExtendedTabPage
-        Me.TabControl2 = New CustomControls.ExtendedTabControl
-        Me.TabPage3 = New CustomControls.ExtendedTabPage
-        Me.ExtendedRichTextBoxCost = New CustomControls.ExtendedRichTextBox
-        Me.TabPage4 = New CustomControls.ExtendedTabPage
-        Me.ExtendedRichTextBoxBenefits = New CustomControls.ExtendedRichTextBox
-        Me.TabPage5 = New CustomControls.ExtendedTabPage
-        Me.ExtendedRichTextBoxAlignations = New CustomControls.ExtendedRichTextBox
+        Me.TabControl1 = New Global.CustomControls.ExtendedTabControl
+        Me.TabPage1 = New Global.CustomControls.ExtendedTabPage
+        Me.ExtendedRichTextBoxObjectifs = New Global.CustomControls.ExtendedRichTextBox
+        Me.TabPage2 = New Global.CustomControls.ExtendedTabPage
+        Me.TabControl2 = New Global.CustomControls.ExtendedTabControl
+        Me.TabPage3 = New Global.CustomControls.ExtendedTabPage
+        Me.ExtendedRichTextBoxCost = New Global.CustomControls.ExtendedRichTextBox
+        Me.TabPage4 = New Global.CustomControls.ExtendedTabPage
+        Me.ExtendedRichTextBoxBenefits = New Global.CustomControls.ExtendedRichTextBox
+        Me.TabPage5 = New Global.CustomControls.ExtendedTabPage
+        Me.ExtendedRichTextBoxAlignations = New Global.CustomControls.ExtendedRichTextBox
         Me.PanelFormProjectScreen3.SuspendLayout()
         Me.TabControl1.SuspendLayout()
         Me.TabPage1.Items.SuspendLayout()
@@ -230,15 +230,15 @@ Partial Class FormProjectScreen3
 
     End Sub
     Friend WithEvents PanelFormProjectScreen3 As System.Windows.Forms.Panel
-    Friend WithEvents TabControl1 As CustomControls.ExtendedTabControl
-    Friend WithEvents TabPage1 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabPage2 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabControl2 As CustomControls.ExtendedTabControl
-    Friend WithEvents TabPage3 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabPage4 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabPage5 As CustomControls.ExtendedTabPage
-    Friend WithEvents ExtendedRichTextBoxObjectifs As CustomControls.ExtendedRichTextBox
-    Friend WithEvents ExtendedRichTextBoxAlignations As CustomControls.ExtendedRichTextBox
-    Friend WithEvents ExtendedRichTextBoxCost As CustomControls.ExtendedRichTextBox
-    Friend WithEvents ExtendedRichTextBoxBenefits As CustomControls.ExtendedRichTextBox
+    Friend WithEvents TabControl1 As Global.CustomControls.ExtendedTabControl
+    Friend WithEvents TabPage1 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabPage2 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabControl2 As Global.CustomControls.ExtendedTabControl
+    Friend WithEvents TabPage3 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabPage4 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabPage5 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents ExtendedRichTextBoxObjectifs As Global.CustomControls.ExtendedRichTextBox
+    Friend WithEvents ExtendedRichTextBoxAlignations As Global.CustomControls.ExtendedRichTextBox
+    Friend WithEvents ExtendedRichTextBoxCost As Global.CustomControls.ExtendedRichTextBox
+    Friend WithEvents ExtendedRichTextBoxBenefits As Global.CustomControls.ExtendedRichTextBox
 End Class

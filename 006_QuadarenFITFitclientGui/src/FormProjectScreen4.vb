@@ -8,7 +8,7 @@ Imports System.Collections.Generic
 ''' are created and dropped here on the presenter's request.
 ''' </summary>
 Public Class FormProjectScreen4
-    Implements IViewProjectScreen4
+    Implements IViewProjectScreen4, IViewDescription
 
 #Region "Class-Level Declarations"
 
@@ -94,11 +94,11 @@ Public Class FormProjectScreen4
 #End Region
 
 #Region "Class Methods"
-    Public Function GetChildPanel() As Panel
+    Public Function GetChildPanel() As Panel Implements IChildView.GetChildPanel
         Return GetMainPanel()
     End Function
 
-    Public Sub ShowChild() Implements IChildView.Show
+    Public Sub ShowChild() Implements IChildView.ShowChild
         Me.Show()
         ' Runs after Show, so the form is already visible when the changed-view event and the
         ' default screen are handled.
@@ -106,7 +106,7 @@ Public Class FormProjectScreen4
         Presenter.ShowDefaultScreen()
     End Sub
 
-    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IChildView.SetTopLevel
+    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IChildView.UpdateTopLevel
         ' A form must have top level set to False before it can be placed inside another control.
         Me.SetTopLevel(value)
     End Sub

@@ -23,17 +23,17 @@ Partial Class FormProjectScreen5
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.PanelFormProjectScreen5 = New System.Windows.Forms.Panel
-        Me.TabControl1 = New CustomControls.ExtendedTabControl
-        Me.TabPage1 = New CustomControls.ExtendedTabPage
-        Me.TabPage2 = New CustomControls.ExtendedTabPage
-        Me.TabPage3 = New CustomControls.ExtendedTabPage
-        Me.TabPage4 = New CustomControls.ExtendedTabPage
-        Me.TabPage5 = New CustomControls.ExtendedTabPage
-        Me.ExtendedRichTextBoxPreconditions = New CustomControls.ExtendedRichTextBox
-        Me.ExtendedRichTextBoxConstraints = New CustomControls.ExtendedRichTextBox
-        Me.ExtendedRichTextBoxDependencies = New CustomControls.ExtendedRichTextBox
-        Me.ExtendedRichTextBoxRisk = New CustomControls.ExtendedRichTextBox
-        Me.ExtendedRichTextBoxSupport = New CustomControls.ExtendedRichTextBox
+        Me.TabControl1 = New Global.CustomControls.ExtendedTabControl
+        Me.TabPage1 = New Global.CustomControls.ExtendedTabPage
+        Me.TabPage2 = New Global.CustomControls.ExtendedTabPage
+        Me.TabPage3 = New Global.CustomControls.ExtendedTabPage
+        Me.TabPage4 = New Global.CustomControls.ExtendedTabPage
+        Me.TabPage5 = New Global.CustomControls.ExtendedTabPage
+        Me.ExtendedRichTextBoxPreconditions = New Global.CustomControls.ExtendedRichTextBox
+        Me.ExtendedRichTextBoxConstraints = New Global.CustomControls.ExtendedRichTextBox
+        Me.ExtendedRichTextBoxDependencies = New Global.CustomControls.ExtendedRichTextBox
+        Me.ExtendedRichTextBoxRisk = New Global.CustomControls.ExtendedRichTextBox
+        Me.ExtendedRichTextBoxSupport = New Global.CustomControls.ExtendedRichTextBox
         Me.PanelFormProjectScreen5.SuspendLayout()
         Me.TabControl1.SuspendLayout()
         Me.TabPage1.Items.SuspendLayout()
@@ -228,16 +228,16 @@ Partial Class FormProjectScreen5
 
     End Sub
     Friend WithEvents PanelFormProjectScreen5 As System.Windows.Forms.Panel
-    Friend WithEvents TabControl1 As CustomControls.ExtendedTabControl
-    Friend WithEvents TabPage1 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabPage2 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabPage3 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabPage4 As CustomControls.ExtendedTabPage
-    Friend WithEvents TabPage5 As CustomControls.ExtendedTabPage
-    Friend WithEvents ExtendedRichTextBoxPreconditions As CustomControls.ExtendedRichTextBox
-    Friend WithEvents ExtendedRichTextBoxConstraints As CustomControls.ExtendedRichTextBox
-    Friend WithEvents ExtendedRichTextBoxDependencies As CustomControls.ExtendedRichTextBox
-    Friend WithEvents ExtendedRichTextBoxRisk As CustomControls.ExtendedRichTextBox
-    Friend WithEvents ExtendedRichTextBoxSupport As CustomControls.ExtendedRichTextBox
+    Friend WithEvents TabControl1 As Global.CustomControls.ExtendedTabControl
+    Friend WithEvents TabPage1 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabPage2 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabPage3 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabPage4 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents TabPage5 As Global.CustomControls.ExtendedTabPage
+    Friend WithEvents ExtendedRichTextBoxPreconditions As Global.CustomControls.ExtendedRichTextBox
+    Friend WithEvents ExtendedRichTextBoxConstraints As Global.CustomControls.ExtendedRichTextBox
+    Friend WithEvents ExtendedRichTextBoxDependencies As Global.CustomControls.ExtendedRichTextBox
+    Friend WithEvents ExtendedRichTextBoxRisk As Global.CustomControls.ExtendedRichTextBox
+    Friend WithEvents ExtendedRichTextBoxSupport As Global.CustomControls.ExtendedRichTextBox
 
 End Class

@@ -105,7 +105,7 @@ Public Class FormProjectScreen6
 #End Region
 
 #Region " IViewDescription Implementation "
-    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IViewDescription.UpdateMDIDisplay
+    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IViewDescription.UpdateTopLevel
         ' A form can only be placed inside another control while it is not top-level, so False
         ' allows embedding.
         Me.SetTopLevel(value)
@@ -130,7 +130,7 @@ Public Class FormProjectScreen6
         Return Name
     End Function
 
-    Public Sub UpdateView() Implements IViewDescription.UpdateView
+    Public Sub UpdateView() Implements IViewProjectScreen6.UpdateView
         ' Only the show-changes button follows editability; preview and save stay enabled.
         IsEditable(Presenter.IsEditable)
     End Sub

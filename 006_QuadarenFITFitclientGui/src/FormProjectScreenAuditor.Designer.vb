@@ -25,7 +25,7 @@ Partial Class FormProjectScreenAuditor
         Me.PanelMain = New System.Windows.Forms.Panel
         Me.Label2 = New System.Windows.Forms.Label
         Me.TextBoxAuditorDescription = New System.Windows.Forms.TextBox
-        Me.ListViewComboBoxAuditorRevisionStatus = New CustomControls.ListViewComboBox
+        Me.ListViewComboBoxAuditorRevisionStatus = New Global.CustomControls.ListViewComboBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.PanelMain.SuspendLayout()
         Me.SuspendLayout()
@@ -106,6 +106,6 @@ Partial Class FormProjectScreenAuditor
     Friend WithEvents PanelMain As System.Windows.Forms.Panel
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents TextBoxAuditorDescription As System.Windows.Forms.TextBox
-    Friend WithEvents ListViewComboBoxAuditorRevisionStatus As CustomControls.ListViewComboBox
+    Friend WithEvents ListViewComboBoxAuditorRevisionStatus As Global.CustomControls.ListViewComboBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
 End Class

@@ -129,16 +129,16 @@ Public Class FormProjectScreenAuditor
 
 #Region " IViewWinChildBasic Members "
 
-    Public Function GetChildPanel() As System.Windows.Forms.Panel Implements IViewWinChildBasic.GetChildPanel
+    Public Function GetChildPanel() As System.Windows.Forms.Panel Implements IChildView.GetChildPanel
         ' This screen has no child panel or toolstrip; callers get Nothing.
         Return Nothing
     End Function
 
-    Public Function GetText() As String Implements IViewWinChildBasic.GetText
+    Public Function GetText() As String Implements IChildView.GetText
         Return SCREEN_NAME
     End Function
 
-    Public Sub ShowChild() Implements IViewWinChildBasic.ShowChild
+    Public Sub ShowChild() Implements IChildView.ShowChild
         Try
             Me.Show()
             Me.Presenter.SendChangedViewEvent()
@@ -148,7 +148,7 @@ Public Class FormProjectScreenAuditor
         End Try
     End Sub
 
-    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IViewWinChildBasic.UpdateTopLevel
+    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IChildView.UpdateTopLevel
         SetTopLevel(value)
     End Sub
 
@@ -156,15 +156,15 @@ Public Class FormProjectScreenAuditor
 
 #Region " IViewChildForm Members "
 
-    Public Function GetMainPanel() As System.Windows.Forms.Panel Implements IViewChildForm.GetMainPanel
+    Public Function GetMainPanel() As System.Windows.Forms.Panel Implements IChildView.GetMainPanel
         Return Me.PanelMain
     End Function
 
-    Public Function GetToolstrip() As System.Windows.Forms.ToolStrip Implements IViewChildForm.GetToolstrip
+    Public Function GetToolstrip() As System.Windows.Forms.ToolStrip Implements IChildView.GetToolstrip
         Return Nothing
     End Function
 
-    Public Function GetName() As String Implements Presenters.IViewChildForm.GetName
+    Public Function GetName() As String Implements IViewFormProjectEditorChild.GetName
         Return Me.Name
     End Function
 
@@ -177,7 +177,7 @@ Public Class FormProjectScreenAuditor
         End Try
     End Sub
 
-    Public Sub UpdateView(ByVal project As Business.DataHolders.ProjectProposalRevision) Implements IViewFormProjectScreen.UpdateView
+    Public Sub UpdateView(ByVal project As Business.DataHolders.ProjectProposalRevision) Implements IViewProjectScreenAuditor.UpdateView
         ' Name and id are stored as the selection handler reads them: text for the name, Tag for
         ' the id.
         Me.ListViewComboBoxAuditorRevisionStatus.Text = project.RevisionInformation.RevisionStatus.Name

@@ -67,19 +67,19 @@ Public Class FormRole
 
 #Region " IViewWinChildBasic Members "
 
-    Public Function GetChildPanel() As System.Windows.Forms.Panel Implements Presenters.IViewWinChildBasic.GetChildPanel
+    Public Function GetChildPanel() As System.Windows.Forms.Panel Implements Presenters.IChildView.GetChildPanel
         Return PanelChild
     End Function
 
-    Public Function GetText() As String Implements Presenters.IViewWinChildBasic.GetText
+    Public Function GetText() As String Implements Presenters.IChildView.GetText
         Return SCREEN_NAME
     End Function
 
-    Public Sub ShowChild() Implements Presenters.IViewWinChildBasic.ShowChild
+    Public Sub ShowChild() Implements Presenters.IChildView.ShowChild
         Show()
     End Sub
 
-    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements Presenters.IViewWinChildBasic.UpdateTopLevel
+    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements Presenters.IChildView.UpdateTopLevel
         SetTopLevel(value)
     End Sub
 
@@ -87,11 +87,11 @@ Public Class FormRole
 
 #Region " IViewChildForm Members "
 
-    Public Function GetMainPanel() As System.Windows.Forms.Panel Implements IViewChildForm.GetMainPanel
+    Public Function GetMainPanel() As System.Windows.Forms.Panel Implements IChildView.GetMainPanel
         Return PanelMain
     End Function
 
-    Public Function GetToolstrip() As System.Windows.Forms.ToolStrip Implements IViewChildForm.GetToolstrip
+    Public Function GetToolstrip() As System.Windows.Forms.ToolStrip Implements IChildView.GetToolstrip
         Return ToolStripMain
     End Function
 

@@ -26,7 +26,7 @@ Partial Class FormRoleOverview
         Me.ToolStripMain = New System.Windows.Forms.ToolStrip()
         Me.ToolStripButtonClose = New System.Windows.Forms.ToolStripButton()
         Me.PanelMain = New System.Windows.Forms.Panel()
-        Me.ExtendedListViewRole = New CustomControls.ExtendedListView()
+        Me.ExtendedListViewRole = New Global.CustomControls.ExtendedListView()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.ToolStripButtonAdd = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonRemove = New System.Windows.Forms.ToolStripButton()
@@ -130,7 +130,7 @@ Partial Class FormRoleOverview
     Friend WithEvents ToolStripMain As System.Windows.Forms.ToolStrip
     Friend WithEvents PanelMain As System.Windows.Forms.Panel
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
-    Friend WithEvents ExtendedListViewRole As CustomControls.ExtendedListView
+    Friend WithEvents ExtendedListViewRole As Global.CustomControls.ExtendedListView
     Friend WithEvents ToolStripButtonClose As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButtonAdd As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButtonRemove As System.Windows.Forms.ToolStripButton

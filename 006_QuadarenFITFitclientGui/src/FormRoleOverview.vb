@@ -139,13 +139,13 @@ Public Class FormRoleOverview
     End Property
 
     'IGuiChild
-    Public Function GetChildPanel() As Panel Implements IGuiChild.GetChildPanel
+    Public Function GetChildPanel() As Panel Implements IChildView.GetChildPanel
         Return Nothing
     End Function
-    Public Function GetText() As String Implements IGuiChild.GetText
+    Public Function GetText() As String Implements IChildView.GetText
         Return SCREEN_NAME
     End Function
-    Public Sub ShowChild() Implements IGuiChild.ShowChild
+    Public Sub ShowChild() Implements IChildView.ShowChild
         Try
             ' If loading the roles throws, the form is not shown and the error appears in a
             ' message box.
@@ -156,14 +156,14 @@ Public Class FormRoleOverview
             MessageBox.Show(ex.Message)
         End Try
     End Sub
-    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IGuiChild.UpdateTopLevel
+    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IChildView.UpdateTopLevel
         ' A form must have top-level set to False before it can be placed inside another control.
         Me.SetTopLevel(value)
     End Sub
-    Public Function GetMainPanel() As Panel Implements IGuiChild.GetMainPanel
+    Public Function GetMainPanel() As Panel Implements IChildView.GetMainPanel
         Return PanelMain
     End Function
-    Public Function GetToolstrip() As ToolStrip Implements IGuiChild.GetToolstrip
+    Public Function GetToolstrip() As ToolStrip Implements IChildView.GetToolstrip
         Return Me.ToolStripMain
     End Function
 

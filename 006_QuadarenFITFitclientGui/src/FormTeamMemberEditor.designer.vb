@@ -24,15 +24,15 @@ Partial Class FormTeamMemberEditor
     Private Sub InitializeComponent()
         Me.PanelMain = New System.Windows.Forms.Panel()
         Me.Label6 = New System.Windows.Forms.Label()
-        Me.ListViewComboBoxRole = New CustomControls.ListViewComboBox()
+        Me.ListViewComboBoxRole = New Global.CustomControls.ListViewComboBox()
         Me.LabelEmailAddress = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
-        Me.ListViewComboBoxReportTo = New CustomControls.ListViewComboBox()
+        Me.ListViewComboBoxReportTo = New Global.CustomControls.ListViewComboBox()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.LabelSubDepartment = New System.Windows.Forms.Label()
         Me.LabelDepartment = New System.Windows.Forms.Label()
         Me.LabelEmployeeName = New System.Windows.Forms.Label()
-        Me.ListViewComboBoxTeamMember = New CustomControls.ListViewComboBox()
+        Me.ListViewComboBoxTeamMember = New Global.CustomControls.ListViewComboBox()
         Me.ColumnHeader1 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.ColumnHeader2 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
@@ -297,14 +297,14 @@ Partial Class FormTeamMemberEditor
     Friend WithEvents LabelSubDepartment As System.Windows.Forms.Label
     Friend WithEvents LabelDepartment As System.Windows.Forms.Label
     Friend WithEvents LabelEmployeeName As System.Windows.Forms.Label
-    Friend WithEvents ListViewComboBoxTeamMember As CustomControls.ListViewComboBox
+    Friend WithEvents ListViewComboBoxTeamMember As Global.CustomControls.ListViewComboBox
     Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents ListViewComboBoxReportTo As CustomControls.ListViewComboBox
+    Friend WithEvents ListViewComboBoxReportTo As Global.CustomControls.ListViewComboBox
     Friend WithEvents LabelEmailAddress As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents ListViewComboBoxRole As CustomControls.ListViewComboBox
+    Friend WithEvents ListViewComboBoxRole As Global.CustomControls.ListViewComboBox
     Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
 End Class

@@ -111,7 +111,7 @@ Public Class FormTeamMemberEditor
         ListViewComboBoxKeyPressed(Me.ListViewComboBoxReportTo)
     End Sub
 
-    Private Sub ListViewComboBoxKeyPressed(ByVal listviewCombobox As CustomControls.ListViewComboBox)
+    Private Sub ListViewComboBoxKeyPressed(ByVal listviewCombobox As Global.CustomControls.ListViewComboBox)
         Try
             ' Searches from the first item and includes sub items, so typed text can match a name
             ' as well as an ID. The first match from the top is selected and scrolled into view.
@@ -151,35 +151,35 @@ Public Class FormTeamMemberEditor
         End Set
     End Property
 
-    Public Function GetChildPanel() As System.Windows.Forms.Panel Implements IView.GetChildPanel
+    Public Function GetChildPanel() As System.Windows.Forms.Panel Implements IChildView.GetChildPanel
         ' This form offers no child panel, so hosts receive Nothing.
         Return Nothing
     End Function
 
-    Public Function GetMainPanel() As System.Windows.Forms.Panel Implements IView.GetMainPanel
+    Public Function GetMainPanel() As System.Windows.Forms.Panel Implements IChildView.GetMainPanel
         Return Me.PanelMain
     End Function
 
-    Public Function GetText() As String Implements IView.GetText
+    Public Function GetText() As String Implements IChildView.GetText
         Return FormTeamMemberEditor.SCREEN_NAME
     End Function
 
-    Public Function GetToolstrip() As ToolStrip Implements IView.GetToolstrip
+    Public Function GetToolstrip() As ToolStrip Implements IChildView.GetToolstrip
         ' This form offers no toolstrip of its own, so hosts receive Nothing.
         Return Nothing
     End Function
 
-    Public Sub ShowChild() Implements IView.ShowChild
+    Public Sub ShowChild() Implements IChildView.ShowChild
         Me.Show()
         ' The view is shown before the presenter announces the change.
         Me.Presenter.SendChangedViewEvent()
     End Sub
 
-    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IView.UpdateTopLevel
+    Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IChildView.UpdateTopLevel
         Me.SetTopLevel(value)
     End Sub
 
-    Public Sub UpdateView(ByVal teamMember As DataHolders.TeamMember)
+    Public Sub UpdateView(ByVal teamMember As DataHolders.TeamMember) Implements IViewFormTeamMemberEditor.UpdateView
         Me.ListViewComboBoxTeamMember.Text = teamMember.EmployeeId
         Me.LabelEmployeeName.Text = teamMember.EmployeeName
         Me.LabelDepartment.Text = teamMember.Department
@@ -210,7 +210,7 @@ Public Class FormTeamMemberEditor
         Me.ListViewComboBoxReportTo.ListView.VirtualModeCache.Clear()
     End Sub
 
-    Public Sub AddToListViewComboBoxReportTo(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of CustomControls.FourStateListViewItem)) Implements IViewFormTeamMemberEditor.AddToListViewComboBoxReportTo
+    Public Sub AddToListViewComboBoxReportTo(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of Global.CustomControls.FourStateListViewItem)) Implements IViewFormTeamMemberEditor.AddToListViewComboBoxReportTo
         Me.ListViewComboBoxReportTo.ListView.VirtualModeCache.AddRange(fourStateListViewItems)
     End Sub
 
@@ -218,7 +218,7 @@ Public Class FormTeamMemberEditor
         Me.ListViewComboBoxRole.ListView.VirtualModeCache.Clear()
     End Sub
 
-    Public Sub AddToListViewComboBoxRole(ByVal fourStateListViewItem As CustomControls.FourStateListViewItem) Implements IViewFormTeamMemberEditor.AddToListViewComboBoxRole
+    Public Sub AddToListViewComboBoxRole(ByVal fourStateListViewItem As Global.CustomControls.FourStateListViewItem) Implements IViewFormTeamMemberEditor.AddToListViewComboBoxRole
         Me.ListViewComboBoxRole.ListView.VirtualModeCache.Add(fourStateListViewItem)
     End Sub
 
@@ -226,7 +226,7 @@ Public Class FormTeamMemberEditor
         Me.ListViewComboBoxTeamMember.ListView.VirtualModeCache.Clear()
     End Sub
 
-    Public Sub AddToListViewComboBoxTeamMember(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of CustomControls.FourStateListViewItem)) Implements IViewFormTeamMemberEditor.AddToListViewComboBoxTeamMember
+    Public Sub AddToListViewComboBoxTeamMember(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of Global.CustomControls.FourStateListViewItem)) Implements IViewFormTeamMemberEditor.AddToListViewComboBoxTeamMember
         Me.ListViewComboBoxTeamMember.ListView.VirtualModeCache.AddRange(fourStateListViewItems)
     End Sub
 End Class

@@ -24,10 +24,10 @@ Partial Class FormTiming_Team
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormTiming_Team))
         Me.PanelMain = New System.Windows.Forms.Panel
-        Me.TabControl1 = New CustomControls.ExtendedTabControl
-        Me.TabPage1 = New CustomControls.ExtendedTabPage
+        Me.TabControl1 = New Global.CustomControls.ExtendedTabControl
+        Me.TabPage1 = New Global.CustomControls.ExtendedTabPage
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer
-        Me.ListViewWorkPackage = New CustomControls.ExtendedListView
+        Me.ListViewWorkPackage = New Global.CustomControls.ExtendedListView
         Me.ColumnHeader1 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
         Me.ColumnHeader2 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
         Me.ColumnHeader3 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
@@ -35,7 +35,7 @@ Partial Class FormTiming_Team
         Me.ToolStripWorkPackage = New System.Windows.Forms.ToolStrip
         Me.ToolStripButtonAddWorkPackage = New System.Windows.Forms.ToolStripButton
         Me.ToolStripButtonRemoveWorkPackage = New System.Windows.Forms.ToolStripButton
-        Me.ListViewMilestones = New CustomControls.ExtendedListView
+        Me.ListViewMilestones = New Global.CustomControls.ExtendedListView
         Me.ColumnHeader5 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
         Me.ColumnHeader6 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
         Me.ColumnHeader7 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
@@ -43,8 +43,8 @@ Partial Class FormTiming_Team
         Me.ToolStripMilestone = New System.Windows.Forms.ToolStrip
         Me.ToolStripButtonAddMilestone = New System.Windows.Forms.ToolStripButton
         Me.ToolStripButtonRemoveMilestone = New System.Windows.Forms.ToolStripButton
-        Me.TabPage2 = New CustomControls.ExtendedTabPage
-        Me.ListViewTeam = New CustomControls.ExtendedListView
+        Me.TabPage2 = New Global.CustomControls.ExtendedTabPage
+        Me.ListViewTeam = New Global.CustomControls.ExtendedListView
         Me.ColumnHeader11 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
         Me.ColumnHeader12 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
         Me.ColumnHeader13 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
@@ -140,7 +140,7 @@ Partial Class FormTiming_Team
         Me.ListViewWorkPackage.Location = New System.Drawing.Point(0, 25)
         Me.ListViewWorkPackage.MultiSelect = False
         Me.ListViewWorkPackage.Name = "ListViewWorkPackage"
-        Me.ListViewWorkPackage.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewWorkPackage.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewWorkPackage.Size = New System.Drawing.Size(403, 162)
         Me.ListViewWorkPackage.TabIndex = 0
         Me.ListViewWorkPackage.UseCompatibleStateImageBehavior = False
@@ -207,7 +207,7 @@ Partial Class FormTiming_Team
         Me.ListViewMilestones.Location = New System.Drawing.Point(0, 25)
         Me.ListViewMilestones.MultiSelect = False
         Me.ListViewMilestones.Name = "ListViewMilestones"
-        Me.ListViewMilestones.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewMilestones.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewMilestones.Size = New System.Drawing.Size(403, 177)
         Me.ListViewMilestones.TabIndex = 1
         Me.ListViewMilestones.UseCompatibleStateImageBehavior = False
@@ -289,7 +289,7 @@ Partial Class FormTiming_Team
         Me.ListViewTeam.Location = New System.Drawing.Point(0, 25)
         Me.ListViewTeam.MultiSelect = False
         Me.ListViewTeam.Name = "ListViewTeam"
-        Me.ListViewTeam.SelectSmallImageList = CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewTeam.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewTeam.Size = New System.Drawing.Size(403, 368)
         Me.ListViewTeam.TabIndex = 0
         Me.ListViewTeam.UseCompatibleStateImageBehavior = False
@@ -385,10 +385,10 @@ Partial Class FormTiming_Team
 
     End Sub
     Friend WithEvents PanelMain As System.Windows.Forms.Panel
-    Friend WithEvents TabControl1 As CustomControls.ExtendedTabControl
-    Friend WithEvents TabPage1 As CustomControls.ExtendedTabPage
+    Friend WithEvents TabControl1 As Global.CustomControls.ExtendedTabControl
+    Friend WithEvents TabPage1 As Global.CustomControls.ExtendedTabPage
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
-    Friend WithEvents ListViewWorkPackage As CustomControls.ExtendedListView
+    Friend WithEvents ListViewWorkPackage As Global.CustomControls.ExtendedListView
     Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
@@ -396,15 +396,15 @@ Partial Class FormTiming_Team
     Friend WithEvents ToolStripWorkPackage As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButtonAddWorkPackage As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButtonRemoveWorkPackage As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ListViewMilestones As CustomControls.ExtendedListView
+    Friend WithEvents ListViewMilestones As Global.CustomControls.ExtendedListView
     Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader7 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ToolStripMilestone As System.Windows.Forms.ToolStrip
-    Friend WithEvents TabPage2 As CustomControls.ExtendedTabPage
+    Friend WithEvents TabPage2 As Global.CustomControls.ExtendedTabPage
     Friend WithEvents ToolStripButtonAddMilestone As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ListViewTeam As CustomControls.ExtendedListView
+    Friend WithEvents ListViewTeam As Global.CustomControls.ExtendedListView
     Friend WithEvents ToolStripTeam As System.Windows.Forms.ToolStrip
     Friend WithEvents ColumnHeader11 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader12 As System.Windows.Forms.ColumnHeader

@@ -182,7 +182,7 @@ Public Class FormTiming_Team
     End Sub
 
     Private Sub ListViewWorkPackage_RetrieveVirtualItem(ByVal sender As Object, ByVal e As System.Windows.Forms.RetrieveVirtualItemEventArgs) Handles ListViewWorkPackage.RetrieveVirtualItem
-        RetrieveVirtualItem(CType(sender, CustomControls.ExtendedListView), Me.Presenter.ListViewWorkPackageItemCache, e)
+        RetrieveVirtualItem(CType(sender, Global.CustomControls.ExtendedListView), Me.Presenter.ListViewWorkPackageItemCache, e)
     End Sub
 
 
@@ -216,7 +216,7 @@ Public Class FormTiming_Team
     End Sub
 
     Private Sub ListViewMilestones_RetrieveVirtualItem(ByVal sender As Object, ByVal e As System.Windows.Forms.RetrieveVirtualItemEventArgs) Handles ListViewMilestones.RetrieveVirtualItem
-        RetrieveVirtualItem(CType(sender, CustomControls.ExtendedListView), Me.Presenter.ListViewMilestoneItemCache, e)
+        RetrieveVirtualItem(CType(sender, Global.CustomControls.ExtendedListView), Me.Presenter.ListViewMilestoneItemCache, e)
     End Sub
 
     Private Sub ListViewTeam_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewTeam.DoubleClick
@@ -247,20 +247,20 @@ Public Class FormTiming_Team
 
 
     Private Sub ListViewTeam_RetrieveVirtualItem(ByVal sender As Object, ByVal e As System.Windows.Forms.RetrieveVirtualItemEventArgs) Handles ListViewTeam.RetrieveVirtualItem
-        RetrieveVirtualItem(CType(sender, CustomControls.ExtendedListView), Me.Presenter.ListViewTeamMemberItemCache, e)
+        RetrieveVirtualItem(CType(sender, Global.CustomControls.ExtendedListView), Me.Presenter.ListViewTeamMemberItemCache, e)
     End Sub
 
     ''' <summary>
     ''' In virtual mode every requested index must get an item. When the cache is missing or shorter
     ''' than the index, a blank item is returned instead, so painting never waits on the presenter.
     ''' </summary>
-    Private Sub RetrieveVirtualItem(ByVal listView As CustomControls.ExtendedListView, ByVal listViewCache As Collections.Generic.List(Of CustomControls.FourStateListViewItem), ByVal e As System.Windows.Forms.RetrieveVirtualItemEventArgs)
+    Private Sub RetrieveVirtualItem(ByVal listView As Global.CustomControls.ExtendedListView, ByVal listViewCache As Collections.Generic.List(Of Global.CustomControls.FourStateListViewItem), ByVal e As System.Windows.Forms.RetrieveVirtualItemEventArgs)
         'Check whether the relevant item is in the cache.
         If Not listViewCache Is Nothing AndAlso listViewCache.Count > 0 AndAlso listViewCache.Count > e.ItemIndex Then
             'A cache hit, so get the ListViewItem from the cache instead of making a new one.
             e.Item = listViewCache.Item(e.ItemIndex)
         Else
-            Dim listViewItem As CustomControls.FourStateListViewItem = Helper.CreateFourStateListViewItem(listView)
+            Dim listViewItem As Global.CustomControls.FourStateListViewItem = Helper.CreateFourStateListViewItem(listView)
             'A cache miss, so create a new ListViewItem and pass it back.
             e.Item = listViewItem
 

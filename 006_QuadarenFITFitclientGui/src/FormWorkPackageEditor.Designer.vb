@@ -24,7 +24,7 @@ Partial Class FormWorkPackageEditor
     Private Sub InitializeComponent()
         Me.PanelMain = New System.Windows.Forms.Panel
         Me.LabelResponsible = New System.Windows.Forms.Label
-        Me.ListViewComboBoxResponsible = New Quadaren.FIT.Fitclient.CustomControls.ListViewComboBox
+        Me.ListViewComboBoxResponsible = New Global.CustomControls.ListViewComboBox
         Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
@@ -83,7 +83,7 @@ Partial Class FormWorkPackageEditor
         Me.ListViewComboBoxResponsible.ListView.Location = New System.Drawing.Point(0, 0)
         Me.ListViewComboBoxResponsible.ListView.MultiSelect = False
         Me.ListViewComboBoxResponsible.ListView.Name = ""
-        Me.ListViewComboBoxResponsible.ListView.SelectSmallImageList = Quadaren.FIT.Fitclient.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
+        Me.ListViewComboBoxResponsible.ListView.SelectSmallImageList = Global.CustomControls.ExtendedListView.SelectedSmallImageList.SmallImageList
         Me.ListViewComboBoxResponsible.ListView.Size = New System.Drawing.Size(300, 200)
         Me.ListViewComboBoxResponsible.ListView.TabIndex = 0
         Me.ListViewComboBoxResponsible.ListView.View = System.Windows.Forms.View.Details
@@ -213,7 +213,7 @@ Partial Class FormWorkPackageEditor
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButtonApply As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButtonCancel As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ListViewComboBoxResponsible As CustomControls.ListViewComboBox
+    Friend WithEvents ListViewComboBoxResponsible As Global.CustomControls.ListViewComboBox
     Friend WithEvents LabelResponsible As System.Windows.Forms.Label
     Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader

@@ -160,7 +160,7 @@ Public Class FormWorkPackageEditor
     ''' Selects the first item containing the pressed characters.
     ''' Displays error message on exception.
     ''' </summary>
-    Private Sub ListViewComboBoxKeyPressed(ByVal listviewCombobox As CustomControls.ListViewComboBox)
+    Private Sub ListViewComboBoxKeyPressed(ByVal listviewCombobox As Global.CustomControls.ListViewComboBox)
         Try
             ' FindItemWithText matches items whose text begins with the search string. True
             ' includes subitems, so both ID and Name are searched, starting at index 0.
@@ -305,7 +305,7 @@ Public Class FormWorkPackageEditor
     ''' <summary>
     ''' Adds the given new fourstatelistitem to the virtualModeCache.
     ''' </summary>
-    Public Sub AddToListViewComboBoxResponsible(ByVal fourStateListViewItem As CustomControls.FourStateListViewItem) Implements IViewFormWorkPackageEditor.AddToListViewComboBoxResponsible
+    Public Sub AddToListViewComboBoxResponsible(ByVal fourStateListViewItem As Global.CustomControls.FourStateListViewItem) Implements IViewFormWorkPackageEditor.AddToListViewComboBoxResponsible
         ListViewComboBoxResponsible.ListView.VirtualModeCache.Add(fourStateListViewItem)
     End Sub
 

@@ -43,6 +43,42 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("FIT")> _
+        Public ReadOnly Property ApplicationId() As String
+            Get
+                Return CType(Me("ApplicationId"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public ReadOnly Property DebugMode() As Boolean
+            Get
+                Return CType(Me("DebugMode"), Boolean)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("2")> _
+        Public ReadOnly Property StatusLeftBorder() As Integer
+            Get
+                Return CType(Me("StatusLeftBorder"), Integer)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("2")> _
+        Public ReadOnly Property StatusTopBorder() As Integer
+            Get
+                Return CType(Me("StatusTopBorder"), Integer)
+            End Get
+        End Property
     End Class
 End Namespace
 
