@@ -153,26 +153,6 @@ Public Class AdminTests
         Assert.Empty(view.Texts("Role"))
     End Sub
 
-    <Theory>
-    <InlineData(True)>
-    <InlineData(False)>
-    Public Sub TheMainWindowShowsTheAdminButtonsOnlyToAnAdmin(ByVal isAdmin As Boolean)
-        TestStore.Execute(String.Format("INSERT INTO privileges (employee_id, is_admin) VALUES ('01234', {0})", isAdmin))
-        TaskInformation.Instance.ApplicationName = "Fitclient"
-        TaskInformation.Instance.IsDevelopment = True
-        Dim mainView As New RecordingView
-        Dim overviewView As New RecordingView
-        Dim overview As New PresenterFormOverview(overviewView)
-        Dim childViews As New Dictionary(Of String, IChildView) From {{PresenterFormMain.OVERVIEW, overviewView}}
-
-        Dim main As New PresenterFormMain(mainView, childViews)
-        overview.RequestIsAdmin()
-        overview.SendChangedViewEvent()
-
-        Assert.Equal(isAdmin, overviewView.AdminButtons.Value)
-        Assert.Equal("Fitclient [Overview] - DEBUG MODE", mainView.Title)
-    End Sub
-
     <Fact>
     Public Sub TheEmployeePickersListOnlyEmployeesInService()
         Dim names As IEnumerable(Of String) = TaskEmployee.Instance.GetAllEmployees().Select(Function(employee) employee.ToString())

@@ -3,17 +3,16 @@ Imports Quadaren.FIT.Fitclient.Presenters
 
 ''' <summary>
 ''' A view that keeps what the presenters hand it: the items of each list, the holder shown
-''' last, the title and the admin flag.
+''' last and the admin flag.
 ''' </summary>
 Friend Class RecordingView
-    Implements IViewFormMain, IViewFormOverview, IViewFormCategoryOverview, IViewFormCategoryEditor, IViewFormSubCategoryEditor,
+    Implements IViewFormOverview, IViewFormCategoryOverview, IViewFormCategoryEditor, IViewFormSubCategoryEditor,
         IViewFormPartDescriptionOverview, IViewFormPartDescriptionEditor, IViewFormRoleOverview, IViewFormRoleEditor,
         IViewFormProjectEditor, IViewFormTiming_Team, IViewFormWorkPackageEditor, IViewFormMilestoneEditor, IViewFormTeamMemberEditor,
         IViewProjectScreen1, IViewProjectScreen2, IViewProjectScreen3, IViewProjectScreenAuditor
 
     Public ReadOnly Lists As New Dictionary(Of String, List(Of FourStateListViewItem))
     Public Shown As Object
-    Public Title As String
     Public AdminButtons As Boolean?
     Public SaveAndCancelEnabled As Boolean?
     Private ReadOnly m_Panel As New Panel
@@ -53,43 +52,6 @@ Friend Class RecordingView
     End Sub
     Public Sub UpdateTopLevel(ByVal value As Boolean) Implements IChildView.UpdateTopLevel
     End Sub
-
-    Public Sub UpdateText(ByVal value As String) Implements IViewFormMain.UpdateText
-        Title = value
-    End Sub
-    Public Sub SetApplicationVersion(ByVal version As String) Implements IViewFormMain.SetApplicationVersion
-    End Sub
-    Public Sub RefreshForm() Implements IViewFormMain.RefreshForm
-    End Sub
-    Public Sub CloseProjectEditor() Implements IViewFormMain.CloseProjectEditor
-    End Sub
-    Public Sub CreateProjectEditor(ByVal project As ProjectProposalRevision) Implements IViewFormMain.CreateProjectEditor
-        Shown = project
-    End Sub
-    Public Function GetProjectEditor() As IViewFormProjectEditor Implements IViewFormMain.GetProjectEditor
-        Return New RecordingView
-    End Function
-    Public Sub CloseCategories() Implements IViewFormMain.CloseCategories
-    End Sub
-    Public Sub CreateCategories() Implements IViewFormMain.CreateCategories
-    End Sub
-    Public Function GetCategories() As IViewFormCategory Implements IViewFormMain.GetCategories
-        Return Nothing
-    End Function
-    Public Sub ClosePartDescription() Implements IViewFormMain.ClosePartDescription
-    End Sub
-    Public Sub CreatePartDescription() Implements IViewFormMain.CreatePartDescription
-    End Sub
-    Public Function GetPartDescription() As IViewFormPartDescription Implements IViewFormMain.GetPartDescription
-        Return Nothing
-    End Function
-    Public Sub CloseRole() Implements IViewFormMain.CloseRole
-    End Sub
-    Public Sub CreateRole() Implements IViewFormMain.CreateRole
-    End Sub
-    Public Function GetRole() As IViewFormRole Implements IViewFormMain.GetRole
-        Return Nothing
-    End Function
 
     Public Sub AdminFunction(ByVal enabled As Boolean) Implements IViewFormOverview.AdminFunction
         AdminButtons = enabled

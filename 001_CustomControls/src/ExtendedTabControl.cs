@@ -147,8 +147,6 @@ namespace CustomControls
                   g.DrawImage(image, new Point(xCoord, yCoord));
             }
 
-            // Dispose of the graphics.
-            g.Dispose();
         }
 
         /// <summary>

@@ -61,7 +61,7 @@ Partial Class FormCategory
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(292, 273)
         Me.Controls.Add(Me.PanelMain)
-        Me.Controls.Add(Me.ToolStripMain)
+        Me.PanelMain.Controls.Add(Me.ToolStripMain)
         Me.Name = "FormCategory"
         Me.Text = "FormCategory"
         Me.PanelMain.ResumeLayout(False)

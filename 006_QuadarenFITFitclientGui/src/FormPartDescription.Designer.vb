@@ -55,7 +55,6 @@ Partial Class FormPartDescription
         Me.ToolStripMain.Size = New System.Drawing.Size(292, 25)
         Me.ToolStripMain.TabIndex = 1
         Me.ToolStripMain.Text = "ToolStrip1"
-        Me.ToolStripMain.Visible = False
         '
         'FormPartDescription
         '
@@ -63,7 +62,7 @@ Partial Class FormPartDescription
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(292, 266)
         Me.Controls.Add(Me.PanelMain)
-        Me.Controls.Add(Me.ToolStripMain)
+        Me.PanelMain.Controls.Add(Me.ToolStripMain)
         Me.Name = "FormPartDescription"
         Me.Text = "FormPartDescription"
         Me.PanelMain.ResumeLayout(False)

@@ -61,7 +61,7 @@ Partial Class FormRole
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(292, 266)
         Me.Controls.Add(Me.PanelMain)
-        Me.Controls.Add(Me.ToolStripMain)
+        Me.PanelMain.Controls.Add(Me.ToolStripMain)
         Me.Name = "FormRole"
         Me.Text = "FormRole"
         Me.PanelMain.ResumeLayout(False)

@@ -2,6 +2,8 @@
 // NotImplementedException: only the members VerifyCredentials uses. Bind does a real LDAP
 // simple bind through Novell.Directory.Ldap (shipped with Mono) and throws if it is refused.
 using System.Net;
+using System.Reflection;
+using System.Threading;
 
 namespace System.DirectoryServices.Protocols
 {
@@ -46,10 +48,20 @@ namespace System.DirectoryServices.Protocols
             connection.Bind(Novell.Directory.Ldap.LdapConnection.Ldap_V3, Credential.UserName, Credential.Password);
         }
 
+        // Under Mono, Novell's reader thread dies of an ObjectDisposedException, which ends the
+        // whole program, when Disconnect closes the stream just as the reader comes back to read
+        // after a reply: the reader is stopped first.
         public void Dispose()
         {
             if (connection.Connected)
             {
+                object conn = typeof(Novell.Directory.Ldap.LdapConnection).GetField("conn", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(connection);
+                Thread reader = (Thread)conn.GetType().GetField("reader", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(conn);
+                if (reader != null)
+                {
+                    reader.Abort();
+                    reader.Join();
+                }
                 connection.Disconnect();
             }
         }

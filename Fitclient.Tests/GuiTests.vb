@@ -1,0 +1,152 @@
+Imports System.Reflection
+Imports Quadaren.FIT.Fitclient.Gui
+
+''' <summary>
+''' The windows as the program joins them: a sign-in against the stand-ins, the hand-ins of the
+''' program's start, then the main window, driven through its buttons.
+''' </summary>
+Public Class GuiTests
+    Implements IDisposable
+
+    Private ReadOnly m_Main As FormMain
+
+    Public Sub New()
+        TestStore.Reset()
+        TestStore.Execute("INSERT INTO privileges (employee_id, is_admin) VALUES ('01234', true);" &
+                          "INSERT INTO category (description) VALUES ('IT'); INSERT INTO sub_category (description, category_id) VALUES ('Laptops', 1);" &
+                          "INSERT INTO form_description (form_name, description) VALUES ('FormProjectScreen2', 'Why the project is needed')")
+        Dim login As New Quadaren.CustomControls.CheckLogin("Fitclient", "1.0.0.0", "FIT", False, "1234")
+        login.Show()
+        DirectCast(login.Controls.Find("TextBoxPassword", True)(0), TextBox).Text = "fit-demo"
+        login.ButtonAccept.PerformClick()
+        TaskInformation.Instance.UserId = login.UserName
+        TaskInformation.Instance.ApplicationName = "Fitclient"
+        TaskInformation.Instance.ApplicationVersion = "1.0.0.0"
+        TaskInformation.Instance.IsDevelopment = False
+        Repository.WordFactory = Quadaren.FIT.Fitclient.Word2007.WordFactory.Instance
+        m_Main = New FormMain()
+        m_Main.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Main.Hide()
+    End Sub
+
+    Private Function Find(Of T As Control)(ByVal name As String) As T
+        Return DirectCast(m_Main.Controls.Find(name, True).First(Function(control) control.Visible), T)
+    End Function
+
+    ''' <summary>
+    ''' Clicks the button of that name on the tool strip where the user sees it.
+    ''' </summary>
+    Private Sub Click(ByVal name As String)
+        ToolStrips(m_Main).First(Function(strip) strip.Visible AndAlso strip.Items.ContainsKey(name)).Items(name).PerformClick()
+    End Sub
+
+    Private Shared Function ToolStrips(ByVal parent As Control) As IEnumerable(Of ToolStrip)
+        Return parent.Controls.OfType(Of ToolStrip)().Concat(parent.Controls.Cast(Of Control)().SelectMany(Function(child) ToolStrips(child)))
+    End Function
+
+    Private Function Texts(ByVal listView As String) As List(Of String)
+        Return Find(Of ExtendedListView)(listView).VirtualModeCache.ConvertAll(Function(item) item.Text)
+    End Function
+
+    ''' <summary>
+    ''' Picks an item of a pick-list as the user does: the list opens (a list without a DropDown
+    ''' handler is filled beforehand), then one of its items is chosen.
+    ''' </summary>
+    Private Sub Pick(ByVal comboName As String, ByVal text As String)
+        Dim combo As ListViewComboBox = Find(Of ListViewComboBox)(comboName)
+        Dim dropDown As [Delegate] = DirectCast(GetType(ListViewComboBox).GetField("DropDown", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(combo), [Delegate])
+        If dropDown IsNot Nothing Then dropDown.DynamicInvoke(combo, EventArgs.Empty)
+        Dim item As FourStateListViewItem = combo.ListView.VirtualModeCache.First(Function(candidate) candidate.Text = text)
+        GetType(ListViewComboBox).GetProperty("SelectedListViewitem").SetValue(combo, item)
+    End Sub
+
+    Private Sub SaveNewProposal(ByVal name As String)
+        Click("ToolStripButtonNew")
+        Find(Of TextBox)("TextBoxProjectName").Text = name
+        Pick("ListViewComboBoxCategory", "IT")
+        Pick("ListViewComboBoxSubCategory", "Laptops")
+        Pick("ListViewComboBoxAuditor", TestStore.BOB)
+        Click("ToolStripButtonSave")
+    End Sub
+
+    <Fact>
+    Public Sub SavingANewProposalStoresIt()
+        SaveNewProposal("Intranet")
+        Click("ToolStripButtonClose")
+
+        Assert.Equal("Fitclient [Overview]", m_Main.Text)
+        Assert.Equal({"Intranet"}, Texts("ListViewName"))
+        Dim stored As ProjectProposalRevision = TaskProjectProposalRevision.Instance.GetAllRevisionsForProjectPrososalNameId(CInt(Find(Of ExtendedListView)("ListViewName").VirtualModeCache(0).Tag), Nothing).Single()
+        Assert.Equal("Bob Auditor", stored.Auditor.EmployeeName)
+        Assert.Equal("Laptops", stored.SubCategory.Description)
+    End Sub
+
+    <Fact>
+    Public Sub TheOverviewListsTheRevisionsOfTheChosenName()
+        SaveNewProposal("Intranet")
+        Click("ToolStripButtonClose")
+
+        Dim names As ExtendedListView = Find(Of ExtendedListView)("ListViewName")
+        Dim bounds As Rectangle = names.GetItemRect(0)
+        Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, bounds.X + 2, bounds.Y + 2, 0)
+        For Each handler As String In {"OnMouseDown", "OnMouseClick"}
+            GetType(Control).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(names, {mouse})
+        Next
+
+        Assert.Equal({"1.0.0"}, Texts("ListViewRevision"))
+        Assert.Equal("Draft", Find(Of ExtendedListView)("ListViewRevision").VirtualModeCache(0).SubItems(1).Text)
+    End Sub
+
+    <Fact>
+    Public Sub TheEditorPagesThroughEveryScreen()
+        Click("ToolStripButtonNew")
+        Dim page As Label = Find(Of Label)("LabelCurrentPage")
+        Assert.Equal("1\6", page.Text)
+        Assert.Equal("Fitclient [Screen 1]", m_Main.Text)
+
+        Click("ToolStripButtonNext")
+        Assert.Equal("2\6", page.Text)
+        Assert.Equal("Why the project is needed", Find(Of TextBox)("TextBoxDescription").Text)
+        For screen As Integer = 3 To 6
+            Click("ToolStripButtonNext")
+            Assert.Equal(screen & "\6", page.Text)
+        Next
+        Click("ToolStripButtonNext")
+        Assert.Equal("6\6", page.Text)
+        Click("ToolStripButtonPrevious")
+        Assert.Equal("5\6", page.Text)
+
+        Click("ToolStripButtonCancel")
+        Assert.Equal("Fitclient [Overview]", m_Main.Text)
+    End Sub
+
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub TheMainWindowShowsTitleVersionAndTheAdminButtonsOnlyToAnAdmin(ByVal isAdmin As Boolean)
+        TestStore.Execute(String.Format("UPDATE privileges SET is_admin = {0}", isAdmin))
+        TaskInformation.Instance.IsDevelopment = True
+        Dim main As New FormMain()
+        main.Show()
+
+        Assert.Equal("Fitclient [Overview] - DEBUG MODE", main.Text)
+        Dim strip As ToolStrip = DirectCast(main.Controls("ToolStripMain"), ToolStrip)
+        Assert.Equal(isAdmin, strip.Items("ToolStripButtonCategories").Available)
+        Assert.Equal("1.0.0.0", DirectCast(main.Controls("StatusStripMain"), StatusStrip).Items("ToolStripStatusLabelVersion").Text)
+    End Sub
+
+    <Theory>
+    <InlineData("ToolStripButtonCategories", "Category Overview")>
+    <InlineData("ToolStripButtonPartDescription", "Form Description Overview")>
+    <InlineData("ToolStripButtonRoles", "Role Overview")>
+    Public Sub EachAdminViewOpensAndCloses(ByVal button As String, ByVal title As String)
+        Click(button)
+        Assert.Equal("Fitclient [" & title & "]", m_Main.Text)
+        Click("ToolStripButtonClose")
+        Assert.Equal("Fitclient [Overview]", m_Main.Text)
+    End Sub
+
+End Class
