@@ -55,4 +55,22 @@ Public Class ControlsTests
         Assert.Equal(4, listView.SmallImageList.Images.Count)
     End Sub
 
+    <Fact>
+    Public Sub APickListKeepsItsDropDownButtonClearWhenItsFormScales()
+        Dim form As New Form()
+        form.SuspendLayout()
+        Dim combo As New ListViewComboBox()
+        combo.Size = New Size(121, 21)
+        form.Controls.Add(combo)
+        form.AutoScaleDimensions = New SizeF(4.0!, 10.0!)
+        form.AutoScaleMode = AutoScaleMode.Font
+        form.ResumeLayout(False)
+        form.Show()
+
+        Assert.True(combo.Width > 121)
+        ' The label inside the pick-list leaves the button at its right free for the click.
+        Assert.True(combo.Controls(0).Right < combo.Width - 10)
+        form.Dispose()
+    End Sub
+
 End Class

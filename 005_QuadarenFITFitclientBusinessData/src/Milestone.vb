@@ -7,10 +7,13 @@ Public Class Milestone
     Implements IIdentifier
 
     ''' <summary>
-    ''' -1 is the Id of a new instance.
+    ''' -1 is the Id of a new instance. Begin and end default to the local time at creation, as
+    ''' the editor's date pickers do.
     ''' </summary>
     Public Sub New()
         Id = -1
+        BeginDate = Now
+        EndDate = Now
     End Sub
 
 #Region "IDeepClone"

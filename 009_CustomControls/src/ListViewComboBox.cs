@@ -382,6 +382,13 @@ namespace CustomControls
             OnResize(e);
         }
 
+        // The label is sized from the control's own size in OnResize; scaling it again after
+        // the control (when a form auto-scales) would cover the drop-down button.
+        protected override bool ScaleChildren
+        {
+            get { return false; }
+        }
+
         protected override void OnResize(EventArgs e)
         {
             base.OnResize(e);
