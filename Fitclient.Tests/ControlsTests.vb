@@ -73,4 +73,19 @@ Public Class ControlsTests
         form.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub APickListOpensWithItsListSizedToThePopup()
+        Dim form As New Form()
+        Dim combo As New ListViewComboBox()
+        combo.DropDownWindowSize = New Size(121, 60)
+        combo.ListView.Size = New Size(121, 200)
+        form.Controls.Add(combo)
+        form.Show()
+
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(combo, {EventArgs.Empty})
+
+        Assert.Equal(60, combo.ListView.Height)
+        form.Dispose()
+    End Sub
+
 End Class

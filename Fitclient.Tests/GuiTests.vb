@@ -59,17 +59,32 @@ Public Class GuiTests
         Dim combo As ListViewComboBox = Find(Of ListViewComboBox)(comboName)
         Dim dropDown As [Delegate] = DirectCast(GetType(ListViewComboBox).GetField("DropDown", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(combo), [Delegate])
         If dropDown IsNot Nothing Then dropDown.DynamicInvoke(combo, EventArgs.Empty)
-        Dim item As FourStateListViewItem = combo.ListView.VirtualModeCache.First(Function(candidate) candidate.Text = text)
+        Dim item As ListViewItem = Enumerable.Range(0, combo.ListView.VirtualListSize).Select(Function(index) combo.ListView.Items(index)).First(Function(candidate) candidate.Text = text)
         GetType(ListViewComboBox).GetProperty("SelectedListViewitem").SetValue(combo, item)
     End Sub
 
-    Private Sub SaveNewProposal(ByVal name As String)
+    Private Sub SaveNewProposal(ByVal name As String, Optional ByVal auditor As String = TestStore.BOB, Optional ByVal status As String = "Draft")
         Click("ToolStripButtonNew")
         Find(Of TextBox)("TextBoxProjectName").Text = name
         Pick("ListViewComboBoxCategory", "IT")
         Pick("ListViewComboBoxSubCategory", "Laptops")
-        Pick("ListViewComboBoxAuditor", TestStore.BOB)
+        Pick("ListViewComboBoxAuditor", auditor)
+        Pick("ListViewComboBoxRevisionStatus", status)
         Click("ToolStripButtonSave")
+    End Sub
+
+    ''' <summary>
+    ''' A click on the first name of the overview, then a double click on its first revision.
+    ''' </summary>
+    Private Sub OpenFirstRevision()
+        For Each target As String() In {New String() {"ListViewName", "OnMouseDown", "OnMouseClick"}, New String() {"ListViewRevision", "OnMouseDown", "OnDoubleClick"}}
+            Dim list As ExtendedListView = Find(Of ExtendedListView)(target(0))
+            Dim bounds As Rectangle = list.GetItemRect(0)
+            Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, bounds.X + 2, bounds.Y + 2, 0)
+            For Each handler As String In target.Skip(1)
+                GetType(Control).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {If(handler = "OnDoubleClick", EventArgs.Empty, mouse)})
+            Next
+        Next
     End Sub
 
     <Fact>
@@ -89,15 +104,29 @@ Public Class GuiTests
         SaveNewProposal("Intranet")
         Click("ToolStripButtonClose")
 
-        Dim names As ExtendedListView = Find(Of ExtendedListView)("ListViewName")
-        Dim bounds As Rectangle = names.GetItemRect(0)
-        Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, bounds.X + 2, bounds.Y + 2, 0)
-        For Each handler As String In {"OnMouseDown", "OnMouseClick"}
-            GetType(Control).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(names, {mouse})
-        Next
+        OpenFirstRevision()
+        Click("ToolStripButtonClose")
 
         Assert.Equal({"1.0.0"}, Texts("ListViewRevision"))
         Assert.Equal("Draft", Find(Of ExtendedListView)("ListViewRevision").VirtualModeCache(0).SubItems(1).Text)
+    End Sub
+
+    <Fact>
+    Public Sub TheAuditorReleasesARevisionUnderReview()
+        SaveNewProposal("Intranet", TestStore.ANN, "Review")
+        Click("ToolStripButtonClose")
+        OpenFirstRevision()
+        For screen As Integer = 2 To 7
+            Click("ToolStripButtonNext")
+        Next
+        Assert.Equal("7\7", Find(Of Label)("LabelCurrentPage").Text)
+
+        Pick("ListViewComboBoxAuditorRevisionStatus", "Released")
+        Find(Of TextBox)("TextBoxAuditorDescription").Text = "Go ahead"
+        Click("ToolStripButtonSave")
+
+        Dim saved As ProjectProposalRevision = TaskProjectProposalRevision.Instance.GetSelection()
+        Assert.Equal("1.0.1 Released Go ahead Ann Creator", String.Join(" ", saved.RevisionInformation.RevisionNumber, saved.RevisionInformation.RevisionStatus.Name, saved.RevisionInformation.Description, saved.RevisionInformation.RevisedBy))
     End Sub
 
     <Fact>

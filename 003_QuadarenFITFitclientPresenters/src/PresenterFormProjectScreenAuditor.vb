@@ -55,7 +55,7 @@ Public Class PresenterFormProjectScreenAuditor
                         showState = False
                     End If
                     If showState Then
-                        Dim item As New ListViewItem()
+                        Dim item As New CustomControls.FourStateListViewItem()
                         item.Text = revisionStatus.Name
                         ' Tag carries the status Id, which comes back with the name in
                         ' UpdateRevisionStatus.

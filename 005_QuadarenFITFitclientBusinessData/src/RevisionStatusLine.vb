@@ -23,6 +23,7 @@ Public Class RevisionStatusLine
         Dim clone As New RevisionStatusLine()
         clone.Id = Id
         clone.Description = Description
+        clone.RevisedBy = RevisedBy
         clone.MajorRevision = MajorRevision
         clone.MinorRevision = MinorRevision
         clone.MinorSubRevision = MinorSubRevision

@@ -474,6 +474,9 @@ namespace CustomControls
             // control is not read-only.
             if ((!IsDropDown) && (!IsToolStripDropDownCloseTimerRunning) && (!ReadOnly))
             {
+                // The list is sized to the popup again, as a size set on the list itself would show
+                // its middle rather than its first rows.
+                setDropDownWindowSize(DropDownWindowSize);
                 m_ToolStripDropDown.Show(this, 0, Height);
                 ListView.Focus();
                 IsDropDown = true;
