@@ -2,8 +2,8 @@ Imports CustomControls
 Imports Quadaren.FIT.Fitclient.Presenters
 
 ''' <summary>
-''' A view that keeps what the presenters hand it: the items of each list, the holder shown
-''' last and the admin flag.
+''' A view that keeps what the presenters hand it: the items of each list and the holder shown
+''' last.
 ''' </summary>
 Friend Class RecordingView
     Implements IViewFormOverview, IViewFormCategoryOverview, IViewFormCategoryEditor, IViewFormSubCategoryEditor,
@@ -13,7 +13,6 @@ Friend Class RecordingView
 
     Public ReadOnly Lists As New Dictionary(Of String, List(Of FourStateListViewItem))
     Public Shown As Object
-    Public AdminButtons As Boolean?
     Public SaveAndCancelEnabled As Boolean?
     Private ReadOnly m_Panel As New Panel
     Private ReadOnly m_ToolStrip As New ToolStrip
@@ -54,7 +53,6 @@ Friend Class RecordingView
     End Sub
 
     Public Sub AdminFunction(ByVal enabled As Boolean) Implements IViewFormOverview.AdminFunction
-        AdminButtons = enabled
     End Sub
     Public Sub ClearExtendedListViewName() Implements IViewFormOverview.ClearExtendedListViewName
         Clear("Name")

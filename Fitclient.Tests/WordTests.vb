@@ -15,7 +15,6 @@ Public Class WordTests
 
     Public Sub New()
         TestStore.Reset()
-        SmtpListener.Start()
         Repository.WordFactory = WordFactory.Instance
         TestStore.Execute("INSERT INTO category (description) VALUES ('Infrastructure'); INSERT INTO sub_category (description, category_id) VALUES ('Network', 1);" &
                           "INSERT INTO role (name) VALUES ('Engineer')")
