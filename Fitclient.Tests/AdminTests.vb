@@ -119,6 +119,11 @@ Public Class AdminTests
         overview.Remove(CInt(view.Item("PartDescription", "FormProjectScreen2").Tag))
         overview.RequestAllPartDescriptions()
         Assert.Empty(view.Texts("PartDescription"))
+
+        ' The store refuses a description without its form, as a RepositoryException.
+        editor.RequestDescriptionForForm("FormProjectScreen3")
+        editor.UpdateSelelection("No form chosen", Nothing)
+        Assert.Throws(Of RepositoryException)(Sub() TaskFormDescription.Instance.Save())
     End Sub
 
     <Fact>

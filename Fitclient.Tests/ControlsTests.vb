@@ -50,6 +50,20 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
+    Public Sub AHeaderPageWhoseCloseButtonIsTurnedOffIsNotClosedFromItsOldPlace()
+        Dim page As New HeaderTabPage()
+        page.ShowClose = True
+        page.ShowClose = False
+        Dim header As Control = page.Controls("labelHeader")
+
+        ' Just left of the pin, where the close button stood.
+        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .Invoke(header, {New MouseEventArgs(MouseButtons.Left, 1, header.Width - 21, 4, 0)})
+
+        Assert.False(page.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub ListViewLoadsItsStateImages()
         Dim listView As New ExtendedListView()
         Assert.Equal(4, listView.SmallImageList.Images.Count)

@@ -15,6 +15,7 @@ Public Class GuiTests
         TestStore.Execute("INSERT INTO privileges (employee_id, is_admin) VALUES ('01234', true);" &
                           "INSERT INTO category (description) VALUES ('IT'); INSERT INTO sub_category (description, category_id) VALUES ('Laptops', 1);" &
                           "INSERT INTO form_description (form_name, description) VALUES ('FormProjectScreen2', 'Why the project is needed')")
+        TestStore.UseSignInStandIn()
         Dim login As New Quadaren.CustomControls.CheckLogin("Fitclient", "1.0.0.0", "FIT", False, "1234")
         login.Show()
         DirectCast(login.Controls.Find("TextBoxPassword", True)(0), TextBox).Text = "fit-demo"
@@ -30,6 +31,14 @@ Public Class GuiTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_Main.Hide()
+        ' The program has one main window: each test's leaves the shared dispatchers when it ends.
+        For Each field As FieldInfo In DispatcherEvents()
+            Dim handlers As [Delegate] = DirectCast(field.GetValue(Nothing), [Delegate])
+            For Each handler As [Delegate] In If(handlers?.GetInvocationList(), {}).Where(Function(candidate) TypeOf candidate.Target Is PresenterFormMain)
+                handlers = [Delegate].Remove(handlers, handler)
+            Next
+            field.SetValue(Nothing, handlers)
+        Next
     End Sub
 
     Private Function Find(Of T As Control)(ByVal name As String) As T
@@ -47,6 +56,19 @@ Public Class GuiTests
         Return parent.Controls.OfType(Of ToolStrip)().Concat(parent.Controls.Cast(Of Control)().SelectMany(Function(child) ToolStrips(child)))
     End Function
 
+    ''' <summary>
+    ''' The events of the presenters' shared dispatchers.
+    ''' </summary>
+    Private Shared Function DispatcherEvents() As IEnumerable(Of FieldInfo)
+        Return GetType(IChildView).Assembly.GetTypes().Where(Function(type) type.Name.StartsWith("Dispatcher")) _
+            .SelectMany(Function(type) type.GetFields(BindingFlags.NonPublic Or BindingFlags.Static)) _
+            .Where(Function(field) GetType([Delegate]).IsAssignableFrom(field.FieldType))
+    End Function
+
+    Private Shared Function DispatcherHandlers() As Integer
+        Return DispatcherEvents().Sum(Function(field) If(DirectCast(field.GetValue(Nothing), [Delegate])?.GetInvocationList().Length, 0))
+    End Function
+
     Private Function Texts(ByVal listView As String) As List(Of String)
         Return Find(Of ExtendedListView)(listView).VirtualModeCache.ConvertAll(Function(item) item.Text)
     End Function
@@ -56,7 +78,10 @@ Public Class GuiTests
     ''' handler is filled beforehand), then one of its items is chosen.
     ''' </summary>
     Private Sub Pick(ByVal comboName As String, ByVal text As String)
-        Dim combo As ListViewComboBox = Find(Of ListViewComboBox)(comboName)
+        Pick(Find(Of ListViewComboBox)(comboName), text)
+    End Sub
+
+    Private Shared Sub Pick(ByVal combo As ListViewComboBox, ByVal text As String)
         Dim dropDown As [Delegate] = DirectCast(GetType(ListViewComboBox).GetField("DropDown", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(combo), [Delegate])
         If dropDown IsNot Nothing Then dropDown.DynamicInvoke(combo, EventArgs.Empty)
         Dim item As ListViewItem = Enumerable.Range(0, combo.ListView.VirtualListSize).Select(Function(index) combo.ListView.Items(index)).First(Function(candidate) candidate.Text = text)
@@ -150,6 +175,21 @@ Public Class GuiTests
 
         Click("ToolStripButtonCancel")
         Assert.Equal("Fitclient [Overview]", m_Main.Text)
+
+        ' A closed editor and its screens leave the shared dispatchers.
+        Dim handlers As Integer = DispatcherHandlers()
+        Click("ToolStripButtonNew")
+        Click("ToolStripButtonCancel")
+        Assert.Equal(handlers, DispatcherHandlers())
+    End Sub
+
+    <Fact>
+    Public Sub TheTeamMemberEditorAppliesOnlyWithAMember()
+        TestStore.Execute("INSERT INTO role (name) VALUES ('Developer')")
+        Using editor As New FormTeamMemberEditor()
+            Pick(DirectCast(editor.Controls.Find("ListViewComboBoxRole", True)(0), ListViewComboBox), "Developer")
+            Assert.False(ToolStrips(editor).Single().Items("ToolStripButtonApply").Enabled)
+        End Using
     End Sub
 
     <Theory>
@@ -172,10 +212,12 @@ Public Class GuiTests
     <InlineData("ToolStripButtonPartDescription", "Form Description Overview")>
     <InlineData("ToolStripButtonRoles", "Role Overview")>
     Public Sub EachAdminViewOpensAndCloses(ByVal button As String, ByVal title As String)
+        Dim handlers As Integer = DispatcherHandlers()
         Click(button)
         Assert.Equal("Fitclient [" & title & "]", m_Main.Text)
         Click("ToolStripButtonClose")
         Assert.Equal("Fitclient [Overview]", m_Main.Text)
+        Assert.Equal(handlers, DispatcherHandlers())
     End Sub
 
 End Class

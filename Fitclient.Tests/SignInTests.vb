@@ -4,6 +4,10 @@
 ''' </summary>
 Public Class SignInTests
 
+    Public Sub New()
+        TestStore.UseSignInStandIn()
+    End Sub
+
     Private Function SignIn(ByVal userName As String, ByVal password As String) As Quadaren.CustomControls.CheckLogin
         Dim login As New Quadaren.CustomControls.CheckLogin("Fitclient", "1.0", "FIT", False, "someone")
         login.Show()

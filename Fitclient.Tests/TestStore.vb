@@ -28,6 +28,14 @@ Friend Module TestStore
         TaskInformation.Instance.SetPrivileges = Nothing
     End Sub
 
+    ''' <summary>
+    ''' The sign-in's database is a setting of the program's configuration file, which a test run
+    ''' does not read: the tests point it at the SQL Server stand-in.
+    ''' </summary>
+    Public Sub UseSignInStandIn()
+        Quadaren.CustomControls.My.MySettings.Default("PWDConnectionString") = "Data Source=tcp:127.0.0.1,14330;Initial Catalog=PWD;User ID=usPWD;Password=stand-in"
+    End Sub
+
     Public Sub Execute(ByVal sql As String)
         Using connection As New NpgsqlConnection(CONNECTION_STRING)
             connection.Open()

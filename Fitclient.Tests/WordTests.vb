@@ -68,6 +68,8 @@ Public Class WordTests
                               String.Format("Dig trenches|3 weeks|Ann Creator|{0:d}|Trench ready ({1:d} - {2:d})", Date.Today, #3/1/2025#, #3/21/2025#)}, rows)
                 Assert.Equal("Fibre backbone - revision 1.0.0", main.HeaderParts.Single().Header.InnerText)
                 Assert.Equal("Status: Draft - creator: Ann Creator", main.FooterParts.Single().Footer.InnerText)
+                ' A file Word opens: what the schema requires, such as the header cells' shading.
+                Assert.Empty(New DocumentFormat.OpenXml.Validation.OpenXmlValidator().Validate(document).Select(Function(failure) failure.Path.XPath & " " & failure.Description))
             End Using
         Finally
             File.Delete(filename)

@@ -85,7 +85,10 @@ namespace CustomControls
             {
                 _TextBrush = new SolidBrush(SelectedTabForeColor);
                 // Draw a different background color, and don't paint a focus rectangle.
-                g.FillRectangle(new SolidBrush(SelectedTabBackColor), e.Bounds);
+                using (Brush backBrush = new SolidBrush(SelectedTabBackColor))
+                {
+                    g.FillRectangle(backBrush, e.Bounds);
+                }
 
             }
             else
@@ -102,7 +105,10 @@ namespace CustomControls
             {
                 _StringFormat.FormatFlags = StringFormatFlags.DirectionVertical;
             }
-            g.DrawString(tabPage.Text, this.Font, _TextBrush, _TabBounds, new StringFormat(_StringFormat));            
+            g.DrawString(tabPage.Text, this.Font, _TextBrush, _TabBounds, _StringFormat);
+            // The brush and format are made for this paint alone.
+            _TextBrush.Dispose();
+            _StringFormat.Dispose();
 
             // ImageKey wins over ImageIndex when both are set. The ImageList property must be
             // assigned when a page names an image.

@@ -131,8 +131,8 @@ namespace CustomControls
                 m_Xoffset = this.labelHeader.Width - 16 - 4;
                 int yOffset = (this.labelHeader.Height - 16) / 2;
                 m_RectangleControlBox = new Rectangle(m_Xoffset, yOffset, 16, 16);
-                // m_RectangleClose is not reset in this branch, so it keeps any earlier value
-                // after ShowClose is turned off.
+                // Without a close button there is no close area to hit.
+                m_RectangleClose = Rectangle.Empty;
                 m_RectanglePushPin = new Rectangle(m_Xoffset, yOffset, 16, 16);            
             }
             else
@@ -274,11 +274,28 @@ namespace CustomControls
 
         /// <summary>
         /// Alpha 96 out of 255 makes the highlight about 38% opaque, so the icon stays visible
-        /// under it. A new brush is made on every colour change.
+        /// under it. A new brush is made on every colour change, and the one it replaces is
+        /// released.
         /// </summary>
         private void SetHighLightRectangleBrush()
         {
+            if (this.HighLightRectangleBrush != null)
+            {
+                this.HighLightRectangleBrush.Dispose();
+            }
             this.HighLightRectangleBrush = new SolidBrush(Color.FromArgb(96, HeaderSelectedButtonHighLightColor.R, HeaderSelectedButtonHighLightColor.G, HeaderSelectedButtonHighLightColor.B));
+        }
+
+        /// <summary>
+        /// Releases the last highlight brush with the page.
+        /// </summary>
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing && this.HighLightRectangleBrush != null)
+            {
+                this.HighLightRectangleBrush.Dispose();
+            }
+            base.Dispose(disposing);
         }
 
         #region ITabPage Members

@@ -31,33 +31,37 @@ Public Class IoWord
             Dim templateByteArray() As Byte = File.ReadAllBytes(templateName)
             InMemoryStream = New MemoryStream()
             InMemoryStream.Write(templateByteArray, 0, templateByteArray.Length)
-            ' The package stays open on InMemoryStream. Edits reach that stream only when a
-            ' part is saved, and SaveAs copies that stream.
+            ' The package stays open on InMemoryStream until CloseTemplate. Edits reach that
+            ' stream when a part or the package is saved, and SaveAs copies that stream.
             WordDocument = WordprocessingDocument.Open(InMemoryStream, True)
         Catch ex As Exception
-            Throw New WordExecption(String.Format("Unable to open file {0}.", templateName), ex.InnerException)
+            Throw New WordExecption(String.Format("Unable to open file {0}.", templateName), ex)
         End Try
     End Sub
 
     Public Sub SaveAs(ByVal filename As String) Implements IWordDao.SaveAs
         Try
-            Dim fs As New FileStream(filename, FileMode.Create)
-            ' WriteTo copies the whole buffer regardless of the stream position.
-            InMemoryStream.WriteTo(fs)
-            fs.Flush()
-            fs.Close()
-            fs.Dispose()
+            ' Saving the package writes every part and the package's own index into
+            ' InMemoryStream, so the copy below is a whole document.
+            WordDocument.Save()
+            Using fs As New FileStream(filename, FileMode.Create)
+                ' WriteTo copies the whole buffer regardless of the stream position.
+                InMemoryStream.WriteTo(fs)
+                fs.Flush()
+            End Using
         Catch ex As Exception
-            Throw New WordExecption(String.Format("Unable to save file {0}.", filename), ex.InnerException)
+            Throw New WordExecption(String.Format("Unable to save file {0}.", filename), ex)
         End Try
     End Sub
 
     Public Sub CloseTemplate() Implements IWordDao.CloseTemplate
         Try
+            WordDocument.Dispose()
+            WordDocument = Nothing
             InMemoryStream.Close()
             InMemoryStream.Dispose()
         Catch ex As Exception
-            Throw New WordExecption("Unable to close template file.", ex.InnerException)
+            Throw New WordExecption("Unable to close template file.", ex)
         End Try
     End Sub
 
@@ -92,7 +96,7 @@ Public Class IoWord
             htmlStream.Dispose()
             wordDocXml = Nothing
         Catch ex As Exception
-            Throw New WordExecption("Unable to convert word document to html.", ex.InnerException)
+            Throw New WordExecption("Unable to convert word document to html.", ex)
         End Try
         Return resultHtml
     End Function
@@ -123,7 +127,8 @@ Public Class IoWord
     Private Sub FindAndReplacePlaceHolder(ByVal find As String, ByVal replaceTable As Table)
         Dim mainDocumentPartElements As IEnumerator(Of OpenXmlElement) = FindMainDocumentPartElements(find).GetEnumerator()
         While mainDocumentPartElements.MoveNext()
-            WordDocument.MainDocumentPart.Document.FirstChild.ReplaceChild(replaceTable, mainDocumentPartElements.Current)
+            ' Each placeholder gets a copy, as an element can have only one parent.
+            WordDocument.MainDocumentPart.Document.FirstChild.ReplaceChild(replaceTable.CloneNode(True), mainDocumentPartElements.Current)
         End While
     End Sub
 
@@ -170,7 +175,8 @@ Public Class IoWord
         tableInsideVerticalBorder.Val = borderColorValue
         tableInsideVerticalBorder.Size = borderSizeValue
 
-        Dim borders As New TableBorders(tableTopBorder, tableBottomBorder, tableLeftBorder, tableRightBorder, _
+        ' In the order the schema gives: top, left, bottom, right, then the inside borders.
+        Dim borders As New TableBorders(tableTopBorder, tableLeftBorder, tableBottomBorder, tableRightBorder, _
                                                 tableInsideHorizontalBorder, tableInsideVerticalBorder)
 
         Dim tblProperties As New TableProperties(borders)
@@ -193,16 +199,19 @@ Public Class IoWord
 
             text3.Text = currentTableHeader.Current
             Dim shading1 As Shading = New Shading
+            ' A plain fill: the pattern is required, and the fill is hex without a leading #.
+            shading1.Val = ShadingPatternValues.Clear
             shading1.Color = "auto"
-            shading1.Fill = "#909090"
+            shading1.Fill = "909090"
 
             tcPr.Append(shading1)
             run1Properties1.Append(bold1)
             run1.Append(run1Properties1)
             run1.Append(text3)
             paragraph1.Append(run1)
-            headerCell.Append(paragraph1)
+            ' The cell's properties come before its paragraph, as the schema orders them.
             headerCell.Append(tcPr)
+            headerCell.Append(paragraph1)
             tableRowElements.Add(headerCell)
 
         End While
@@ -284,7 +293,7 @@ Public Class IoWord
             ' so this must run before it.
             WordDocument.MainDocumentPart.Document.Save()
         Catch ex As Exception
-            Throw New WordExecption("Unable to genererate main document.", ex.InnerException)
+            Throw New WordExecption("Unable to genererate main document.", ex)
         End Try
     End Sub
 
@@ -314,7 +323,7 @@ Public Class IoWord
                 End While
             End While
         Catch ex As Exception
-            Throw New WordExecption("Unable to genererate footer.", ex.InnerException)
+            Throw New WordExecption("Unable to genererate footer.", ex)
         End Try
     End Sub
 
@@ -341,7 +350,7 @@ Public Class IoWord
                 End While
             End While
         Catch ex As Exception
-            Throw New WordExecption("Unable to genererate header.", ex.InnerException)
+            Throw New WordExecption("Unable to genererate header.", ex)
         End Try
     End Sub
 

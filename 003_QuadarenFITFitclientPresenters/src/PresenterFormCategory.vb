@@ -59,6 +59,12 @@ Public Class PresenterFormCategory
         ' ignored.
         If sender.GetType Is GetType(PresenterFormCategoryEditor) OrElse sender.GetType Is GetType(PresenterFormSubCategoryEditor) Then
             ShowChildPanelAndToolStrip(ChildViews.Item(CATEGORY_OVERVIEW))
+        ElseIf sender.GetType Is GetType(PresenterFormCategoryOverview) Then
+            ' Closing the overview ends the category view, so this presenter leaves the shared
+            ' dispatchers.
+            RemoveHandler DispatcherClosedViewEvent.ClosedView, AddressOf ClosedView
+            RemoveHandler DispatcherOpenCategoryEditorViewEvent.OpenCategoryEditorView, AddressOf OpenCategoryEditorView
+            RemoveHandler DispatcherOpenSubCategoryEditorViewEvent.OpenSubCategoryEditorView, AddressOf OpenSubCategoryEditorView
         End If
 
     End Sub

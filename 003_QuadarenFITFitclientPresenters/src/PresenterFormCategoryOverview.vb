@@ -96,7 +96,8 @@ Public Class PresenterFormCategoryOverview
     Public Sub Close()
 
         ' The main presenter answers this sender type by closing categories and showing the
-        ' overview.
+        ' overview. This presenter is done with, so it leaves the shared dispatcher first.
+        RemoveHandler DispatcherClosedViewEvent.ClosedView, AddressOf ClosedView
         DispatcherClosedViewEvent.SendClosedViewEvent(Me, New ClosedViewEvent())
 
     End Sub

@@ -99,6 +99,11 @@ Public Class PresenterFormPartDescription
         If sender.GetType Is GetType(PresenterFormPartDescriptionEditor) Then
             Me.View.ClosePartDescriptionEditor()
             Me.ShowChildPanelAndToolStrip(Me.ChildViews(PART_DESCRIPTION_OVERVIEW))
+        ElseIf sender.GetType Is GetType(PresenterFormPartDescriptionOverview) Then
+            ' Closing the overview ends the part description view, so this presenter leaves the
+            ' shared dispatchers.
+            RemoveHandler DispatcherClosedViewEvent.ClosedView, AddressOf Me.ClosedView
+            RemoveHandler DispatcherOpenPartDescriptionEditorViewEvent.OpenPartDescriptionEditorView, AddressOf Me.OpenPartDescriptionEditorView
         End If
     End Sub
 

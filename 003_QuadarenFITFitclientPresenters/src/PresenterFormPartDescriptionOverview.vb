@@ -70,6 +70,8 @@ Public Class PresenterFormPartDescriptionOverview
     End Sub
 
     Public Sub Close()
+        ' The overview is done with, so it leaves the shared dispatcher before it says so.
+        RemoveHandler DispatcherClosedViewEvent.ClosedView, AddressOf Me.ClosedView
         DispatcherClosedViewEvent.SendClosedViewEvent(Me, New ClosedViewEvent())
     End Sub
 

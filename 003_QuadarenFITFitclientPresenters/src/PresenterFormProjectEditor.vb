@@ -110,6 +110,10 @@ Public Class PresenterFormProjectEditor
     End Sub
 
     Public Sub Close()
+        ' The editor is done with, so its presenter leaves the shared dispatchers.
+        RemoveHandler DispatcherChangedViewEvent.ChangedView, AddressOf Me.ChangedView
+        RemoveHandler DispatcherSubEditorOpenedEvent.SubEditorOpened, AddressOf Me.SubEditorOpened
+        RemoveHandler DispatcherAuditorCanSaveEvent.AuditorCanSave, AddressOf Me.AuditorCanSave
         TaskProjectProposalRevision.Instance.ClearSelection()
         DispatcherClosedViewEvent.SendClosedViewEvent(Me, New ClosedViewEvent())
     End Sub

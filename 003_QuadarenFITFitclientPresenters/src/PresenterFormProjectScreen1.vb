@@ -21,6 +21,7 @@ Public Class PresenterFormProjectScreen1
 
         'Handlers
         AddHandler DispatcherRefreshViewOnSaveEvent.RefreshViewOnSave, AddressOf RefreshViewOnSave
+        AddHandler DispatcherClosedViewEvent.ClosedView, AddressOf ClosedView
     End Sub
 
 #End Region
@@ -364,6 +365,17 @@ Public Class PresenterFormProjectScreen1
     ''' </summary>
     Private Sub ThrowException(ByVal sourceException As Exception)
         Throw New Exception(sourceException.Message)
+    End Sub
+
+    ''' <summary>
+    ''' A screen lives as long as its project editor: when the editor closes, this presenter leaves
+    ''' the shared dispatchers.
+    ''' </summary>
+    Private Sub ClosedView(ByVal sender As Object, ByVal e As ClosedViewEvent)
+        If sender.GetType Is GetType(PresenterFormProjectEditor) Then
+            RemoveHandler DispatcherRefreshViewOnSaveEvent.RefreshViewOnSave, AddressOf RefreshViewOnSave
+            RemoveHandler DispatcherClosedViewEvent.ClosedView, AddressOf ClosedView
+        End If
     End Sub
 
     ''' <summary>

@@ -17,6 +17,7 @@ Public Class PresenterFormProjectScreen3
 
         'Handlers
         AddHandler DispatcherRefreshViewOnSaveEvent.RefreshViewOnSave, AddressOf RefreshViewOnSave
+        AddHandler DispatcherClosedViewEvent.ClosedView, AddressOf ClosedView
 
     End Sub
 
@@ -103,6 +104,17 @@ Public Class PresenterFormProjectScreen3
 #End Region
 
 #Region "Private functionality"
+
+    ''' <summary>
+    ''' A screen lives as long as its project editor: when the editor closes, this presenter leaves
+    ''' the shared dispatchers.
+    ''' </summary>
+    Private Sub ClosedView(ByVal sender As Object, ByVal e As ClosedViewEvent)
+        If sender.GetType Is GetType(PresenterFormProjectEditor) Then
+            RemoveHandler DispatcherRefreshViewOnSaveEvent.RefreshViewOnSave, AddressOf RefreshViewOnSave
+            RemoveHandler DispatcherClosedViewEvent.ClosedView, AddressOf ClosedView
+        End If
+    End Sub
 
     ''' <summary>
     ''' Not wrapped in Try, so a failure here goes to whoever raised the save event.

@@ -82,6 +82,13 @@ Public Class PresenterFormProjectScreen4
                 OrElse (sender.GetType() Is GetType(PresenterFormTeamMemberEditor)) Then
 
             ShowChildPanelAndToolStrip(ChildViewsByName(TIMING_TEAM))
+        ElseIf sender.GetType() Is GetType(PresenterFormProjectEditor) Then
+            ' The screen lives as long as its project editor, so this presenter leaves the shared
+            ' dispatchers when the editor closes.
+            RemoveHandler DispatcherClosedViewEvent.ClosedView, AddressOf ClosedView
+            RemoveHandler DispatcherOpenWorkPackageEditorViewEvent.OpenWorkPackageEditorView, AddressOf OpenWorkPackageEditorView
+            RemoveHandler DispatcherOpenMilestoneEditorViewEvent.OpenMilestoneEditorView, AddressOf OpenMilestoneEditorView
+            RemoveHandler DispatcherOpenTeamMemberEditorViewEvent.OpenTeamMemberEditorView, AddressOf OpenTeamMemberEditorView
         End If
     End Sub
 

@@ -15,6 +15,7 @@ Public Class PresenterFormProjectScreen5
         ' After every save the view is refilled from the current selection, so it shows the stored
         ' values.
         AddHandler DispatcherRefreshViewOnSaveEvent.RefreshViewOnSave, AddressOf Me.RefreshViewOnSave
+        AddHandler DispatcherClosedViewEvent.ClosedView, AddressOf Me.ClosedView
     End Sub
 
 #End Region
@@ -91,6 +92,17 @@ Public Class PresenterFormProjectScreen5
 #End Region
 
 #Region "Events"
+
+    ''' <summary>
+    ''' A screen lives as long as its project editor: when the editor closes, this presenter leaves
+    ''' the shared dispatchers.
+    ''' </summary>
+    Private Sub ClosedView(ByVal sender As Object, ByVal e As ClosedViewEvent)
+        If sender.GetType Is GetType(PresenterFormProjectEditor) Then
+            RemoveHandler DispatcherRefreshViewOnSaveEvent.RefreshViewOnSave, AddressOf Me.RefreshViewOnSave
+            RemoveHandler DispatcherClosedViewEvent.ClosedView, AddressOf Me.ClosedView
+        End If
+    End Sub
 
     Private Sub RefreshViewOnSave(ByVal sender As Object, ByVal e As RefreshViewOnSaveEvent)
         ' This handler has no try block, so exceptions from GetSelection or UpdateView reach the

@@ -21,6 +21,7 @@ Public Class PresenterFormProjectScreenAuditor
         Me.View = view
         ListViewRevisionStatusItemCache = New List(Of ListViewItem)
         AddHandler DispatcherRefreshViewOnSaveEvent.RefreshViewOnSave, AddressOf Me.RefreshViewOnSave
+        AddHandler DispatcherClosedViewEvent.ClosedView, AddressOf Me.ClosedView
         ' Sent at construction so the save state matches the current selection before any edit.
         SendAuditorCanSaveEvent()
     End Sub
@@ -124,6 +125,17 @@ Public Class PresenterFormProjectScreenAuditor
         End If
         ' Always sent, so listeners are also told when saving is not allowed.
         DispatcherAuditorCanSaveEvent.SendAuditorCanSaveEvent(Me, New AuditorCanSaveEvent(canSave))
+    End Sub
+
+    ''' <summary>
+    ''' A screen lives as long as its project editor: when the editor closes, this presenter leaves
+    ''' the shared dispatchers.
+    ''' </summary>
+    Private Sub ClosedView(ByVal sender As Object, ByVal e As ClosedViewEvent)
+        If sender.GetType Is GetType(PresenterFormProjectEditor) Then
+            RemoveHandler DispatcherRefreshViewOnSaveEvent.RefreshViewOnSave, AddressOf Me.RefreshViewOnSave
+            RemoveHandler DispatcherClosedViewEvent.ClosedView, AddressOf Me.ClosedView
+        End If
     End Sub
 
     Private Sub RefreshViewOnSave(ByVal sender As Object, ByVal e As RefreshViewOnSaveEvent)

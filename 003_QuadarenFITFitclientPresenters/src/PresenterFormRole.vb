@@ -63,6 +63,11 @@ Public Class PresenterFormRole
             ' The editor is closed first, then the overview is shown again.
             View.CloseRoleEditor()
             ShowChildPanelAndToolStrip(Me.ChildViews(ROLE_OVERVIEW))
+        ElseIf sender.GetType() Is GetType(PresenterFormRoleOverview) Then
+            ' Closing the overview ends the role view, so this presenter leaves the shared
+            ' dispatchers.
+            RemoveHandler DispatcherClosedViewEvent.ClosedView, AddressOf ClosedView
+            RemoveHandler DispatcherOpenRoleEditorViewEvent.OpenRoleEditorView, AddressOf OpenRoleEditorView
         End If
     End Sub
 

@@ -55,6 +55,8 @@ Public Class PresenterFormRoleOverview
     End Sub
 
     Public Sub Close()
+        ' The overview is done with, so it leaves the shared dispatcher before it says so.
+        RemoveHandler DispatcherClosedViewEvent.ClosedView, AddressOf ClosedView
         DispatcherClosedViewEvent.SendClosedViewEvent(Me, New ClosedViewEvent)
     End Sub
 

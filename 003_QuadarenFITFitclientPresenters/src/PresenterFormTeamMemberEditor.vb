@@ -213,7 +213,7 @@ Public Class PresenterFormTeamMemberEditor
 
     ''' <summary>
     ''' Builds new items on every call, because a ListViewItem can sit in only one ListView at a
-    ''' time. Text is never set, so the first column is empty and the display name lands in
+    ''' time. Text is the employee id, which the view reads back, and the display name is in
     ''' sub-item 1.
     ''' </summary>
     Private Function GetFourStateListViewItemsForEmployees() As IList(Of CustomControls.FourStateListViewItem)

@@ -157,6 +157,8 @@ Public Class VerifyCredentials
                         servername, port)))
             connection.Credential = New NetworkCredential(username, password)
             connection.AuthType = AuthType.Basic
+            ' A basic bind sends the password as it is, so the connection is encrypted (LDAPS).
+            connection.SessionOptions.SecureSocketLayer = True
             connection.Bind()
             success = True
         Catch ex As Exception

@@ -24,15 +24,15 @@ Public Class FormCategoryOverview
 
     Private Sub ToolStripButtonRemoveCategory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonRemoveCategory.Click
         Try
-            ' The item comes from the point of the last MouseDown on this list, not from the
-            ' selection, so the entry removed is whatever lies under that point now.
-            Dim clickedItem As ListViewItem = ListViewCategory.GetItemAt(MouseLocationCategory.X, MouseLocationCategory.Y)
-            If clickedItem IsNot Nothing Then
+            ' The category is the one the last MouseDown pressed, whose id MouseDown keeps; the
+            ' row now under that point may be another one after the list scrolled.
+            If Presenter.SelectedCatagoryId <> -1 Then
                 If MessageBox.Show("Remove selected data?", "Question", MessageBoxButtons.YesNo) = DialogResult.Yes Then
-                    Presenter.RemoveCategory(Convert.ToInt32(clickedItem.Tag))
+                    Presenter.RemoveCategory(Presenter.SelectedCatagoryId)
                     ' -1 means no category is selected; ShowChild checks the same value before it
                     ' loads subcategories.
                     Presenter.SelectedCatagoryId = -1
+                    ToolStripButtonAddSubCategoryEnabled(False)
                     Presenter.RequestAllCategories()
                     Presenter.RequestSubCategoriesForCategory(Presenter.SelectedCatagoryId)
                 End If
@@ -50,10 +50,10 @@ Public Class FormCategoryOverview
 
     Private Sub ToolStripButtonRemoveSubCategory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonRemoveSubCategory.Click
         Try
-            Dim clickedItem As ListViewItem = ListViewSubCategory.GetItemAt(MouseLocationSubCategory.X, MouseLocationSubCategory.Y)
-            If clickedItem IsNot Nothing Then
+            ' The subcategory the last MouseDown pressed, as for categories above.
+            If SelectedSubCategoryId <> -1 Then
                 If MessageBox.Show("Remove selected data?", "Question", MessageBoxButtons.YesNo) = DialogResult.Yes Then
-                    Presenter.RemoveSubCategory(Convert.ToInt32(clickedItem.Tag))
+                    Presenter.RemoveSubCategory(SelectedSubCategoryId)
                     Presenter.RequestSubCategoriesForCategory(Presenter.SelectedCatagoryId)
                 End If
             End If
@@ -99,6 +99,8 @@ Public Class FormCategoryOverview
         Dim categoryItemSelected As Boolean
         Dim clickedItem As ListViewItem = ListViewSubCategory.GetItemAt(MouseLocationSubCategory.X, MouseLocationSubCategory.Y)
         If clickedItem IsNot Nothing Then categoryItemSelected = True
+        ' -1 means no subcategory is pressed, as for categories.
+        SelectedSubCategoryId = If(clickedItem IsNot Nothing, Convert.ToInt32(clickedItem.Tag), -1)
         ToolStripButtonRemoveSubCategoryEnabled(categoryItemSelected)
     End Sub
 
@@ -151,6 +153,8 @@ Public Class FormCategoryOverview
     Private Property MouseLocationCategory As Point
 
     Private Property MouseLocationSubCategory As Point
+
+    Private Property SelectedSubCategoryId As Integer = -1
 
     Private Property CacheComparator As ExtendedListviewComparator
 

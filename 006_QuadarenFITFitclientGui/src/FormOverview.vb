@@ -79,8 +79,8 @@ Public Class FormOverview
 
             Dim projectNameItem As ListViewItem = ListViewName.GetItemAt(MouseLocationName.X, MouseLocationName.Y)
             Dim projectName As ProjectProposalName = New ProjectProposalName
-            projectName.Id = Convert.ToInt32(projectNameItem.Tag)
-            projectName.Name = projectNameItem.Text
+            projectName.Id = Convert.ToInt32(projectNameItem?.Tag)
+            projectName.Name = projectNameItem?.Text
             ' This uses the point stored by ListViewRevision_MouseDown. A double click on empty
             ' space finds no item, and no editor opens.
             Dim projectRevisionItem As ListViewItem = ListViewRevision.GetItemAt(MouseLocationRevision.X, MouseLocationRevision.Y)
@@ -178,7 +178,7 @@ Public Class FormOverview
             ' Listeners are notified only after the form is visible.
             Presenter.SendChangedViewEvent()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         Finally
             Cursor.Current = Cursors.Default
         End Try

@@ -33,6 +33,8 @@ Public Class FormPartDescriptionOverview
         End Set
     End Property
 
+    Private Property SelectedPartDescriptionId As Integer = -1
+
     Private m_CacheComparator As ExtendedListviewComparator
     Private Property CacheComparator() As ExtendedListviewComparator
         Get
@@ -69,22 +71,18 @@ Public Class FormPartDescriptionOverview
     End Sub
 
     ''' <summary>
-    ''' Acts on the item under the last MouseDown point, not on the selection. If the list was
-    ''' scrolled or re-sorted since then, a different item may now sit at that point. After
-    ''' removal the whole list is requested again. Errors from either call are shown to the
-    ''' user, not rethrown.
+    ''' Acts on the item the last MouseDown pressed, whose id MouseDown keeps, so a scroll or sort
+    ''' since then does not change it. After removal the whole list is requested again. Errors
+    ''' from either call are shown to the user, not rethrown.
     ''' </summary>
     Private Sub ToolStripButtonRemove_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonRemove.Click
         Try
-            ' Get current item by mouse location
-            Dim item As ListViewItem = Me.ListViewPartDescription.GetItemAt(Me.MouseLocation.X, Me.MouseLocation.Y)
-
             ' When an item was clicked
-            If item IsNot Nothing Then
+            If Me.SelectedPartDescriptionId <> -1 Then
                 ' And the confirmation is given
                 If MessageBox.Show("Remove selected data?", "Question", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                     ' Remove
-                    Me.Presenter.Remove(Convert.ToInt32(item.Tag))
+                    Me.Presenter.Remove(Me.SelectedPartDescriptionId)
 
                     ' Update 
                     Me.Presenter.RequestAllPartDescriptions()
@@ -117,8 +115,8 @@ Public Class FormPartDescriptionOverview
     End Sub
 
     ''' <summary>
-    ''' Stores the point that Remove and DoubleClick later use for hit-testing. Remove is
-    ''' enabled only when this press lands on an item.
+    ''' Stores the point that DoubleClick later uses for hit-testing, and the id Remove acts on.
+    ''' Remove is enabled only when this press lands on an item.
     ''' </summary>
     Private Sub ListViewPartDescription_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListViewPartDescription.MouseDown
         ' Store mouse location
@@ -135,6 +133,8 @@ Public Class FormPartDescriptionOverview
             ' Toolstrip remove button may be enabled
             enable = True
         End If
+        ' The id Remove acts on; -1 when the press hit no item
+        Me.SelectedPartDescriptionId = If(enable, Convert.ToInt32(item.Tag), -1)
 
         ' Enable/disable toolstrip
         Me.ToolStripButtonRemoveEnabled(enable)

@@ -60,9 +60,10 @@ Public Class FormProjectScreen1
             ' reload finishes.
             ListViewComboBoxAuditor.ListView.BeginUpdate()
             Presenter.RequestAllEmployeesForAuditor()
-            ListViewComboBoxAuditor.ListView.EndUpdate()
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
+        Finally
+            ListViewComboBoxAuditor.ListView.EndUpdate()
         End Try
     End Sub
 
@@ -86,9 +87,10 @@ Public Class FormProjectScreen1
         Try
             ListViewComboBoxCategory.ListView.BeginUpdate()
             Presenter.RequestAllCategories()
-            ListViewComboBoxCategory.ListView.EndUpdate()
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
+        Finally
+            ListViewComboBoxCategory.ListView.EndUpdate()
         End Try
     End Sub
 
@@ -147,9 +149,10 @@ Public Class FormProjectScreen1
         Try
             ListViewComboBoxSponsor.ListView.BeginUpdate()
             Presenter.RequestAllEmployeesForSponsor()
-            ListViewComboBoxSponsor.ListView.EndUpdate()
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
+        Finally
+            ListViewComboBoxSponsor.ListView.EndUpdate()
         End Try
     End Sub
 
@@ -175,9 +178,10 @@ Public Class FormProjectScreen1
         Try
             ListViewComboBoxPusher.ListView.BeginUpdate()
             Presenter.RequestAllEmployeesForPusher()
-            ListViewComboBoxPusher.ListView.EndUpdate()
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
+        Finally
+            ListViewComboBoxPusher.ListView.EndUpdate()
         End Try
     End Sub
 
@@ -199,9 +203,10 @@ Public Class FormProjectScreen1
         Try
             ListViewComboBoxCoordinator.ListView.BeginUpdate()
             Presenter.RequestAllEmployeesForCoordinator()
-            ListViewComboBoxCoordinator.ListView.EndUpdate()
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
+        Finally
+            ListViewComboBoxCoordinator.ListView.EndUpdate()
         End Try
     End Sub
 
@@ -223,9 +228,10 @@ Public Class FormProjectScreen1
         Try
             ListViewComboBoxRevisionStatus.ListView.BeginUpdate()
             Presenter.RequestAllRevisionStatuses()
-            ListViewComboBoxRevisionStatus.ListView.EndUpdate()
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
+        Finally
+            ListViewComboBoxRevisionStatus.ListView.EndUpdate()
         End Try
     End Sub
 

@@ -40,13 +40,14 @@ Public Class FormProjectScreen6
     Private Sub ToolStripButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonSave.Click
         Try
             Cursor.Current = Cursors.WaitCursor
-            Dim saveDialog As New SaveFileDialog()
-            saveDialog.Filter = "*.docx|*.docx"
-            ' A cancelled dialog saves nothing and shows no message.
-            If saveDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Presenter.Save(saveDialog.FileName)
-                MessageBox.Show("Document succesfully saved.")
-            End If
+            Using saveDialog As New SaveFileDialog()
+                saveDialog.Filter = "*.docx|*.docx"
+                ' A cancelled dialog saves nothing and shows no message.
+                If saveDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Presenter.Save(saveDialog.FileName)
+                    MessageBox.Show("Document succesfully saved.")
+                End If
+            End Using
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
         Finally

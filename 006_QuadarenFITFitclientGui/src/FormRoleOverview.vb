@@ -26,15 +26,11 @@ Public Class FormRoleOverview
 
     Private Sub ToolStripButtonRemove_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonRemove.Click
         Try
-            ' The row is found from the last MouseDown point, not from SelectedItems, so the
-            ' MouseDown handler must run first to set that point.
-            Dim selectedObject As ListViewItem = ExtendedListViewRole.GetItemAt(Me.MouseLocationRole.X, Me.MouseLocationRole.Y)
-
-            If (selectedObject IsNot Nothing) Then
+            ' The role is the one the last MouseDown pressed, whose id MouseDown keeps; the row
+            ' now under that point may be another one after the list scrolled.
+            If (Me.Presenter.SelectedRoleId <> -1) Then
                 If (MessageBox.Show("Remove selected data?", "Question", MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.Yes) Then
-                    ' The item Tag holds the role id; a Tag that is not numeric throws here and is
-                    ' reported by the Catch below.
-                    Presenter.RemoveRole(Convert.ToInt32(selectedObject.Tag))
+                    Presenter.RemoveRole(Me.Presenter.SelectedRoleId)
                     ' -1 replaces the id of the role just removed before the list is reloaded.
                     Presenter.SelectedRoleId = -1
                     Presenter.RequestAllRoles()

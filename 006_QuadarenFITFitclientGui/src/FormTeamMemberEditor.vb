@@ -139,7 +139,7 @@ Public Class FormTeamMemberEditor
 
     Private Function RequiredFieldsAreFilledIn() As Boolean
         ' Only the team member is required; role and report to do not affect the Apply button.
-        Return Me.ListViewComboBoxTeamMember.Text IsNot Nothing
+        Return Not String.IsNullOrEmpty(Me.ListViewComboBoxTeamMember.Text)
     End Function
 
     Private Property Presenter() As PresenterFormTeamMemberEditor
@@ -184,6 +184,7 @@ Public Class FormTeamMemberEditor
         Me.LabelEmployeeName.Text = teamMember.EmployeeName
         Me.LabelDepartment.Text = teamMember.Department
         Me.LabelSubDepartment.Text = teamMember.SubDepartment
+        Me.LabelEmailAddress.Text = teamMember.EmailAddress
         ' Without a manager the report to box keeps its current text.
         If teamMember.ReportTo IsNot Nothing Then
             Me.ListViewComboBoxReportTo.Text = teamMember.ReportTo.EmployeeName

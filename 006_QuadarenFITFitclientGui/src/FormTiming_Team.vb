@@ -10,6 +10,9 @@ Public Class FormTiming_Team
     Private m_MouseLocationWorkPackage As Point
     Private m_MouseLocationMilestone As Point
     Private m_MouseLocationTeamMember As Point
+    ' The ids of the milestone and team member last pressed; -1 when the press hit no item.
+    Private m_SelectedMilestoneId As Integer = -1
+    Private m_SelectedTeamMemberId As Integer = -1
     Private m_ReadOnlyMode As Boolean
 
     ''' <summary>
@@ -41,17 +44,18 @@ Public Class FormTiming_Team
     Private Sub ToolStripButtonRemoveWorkPackage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonRemoveWorkPackage.Click
 
         Try
-            ' Removal acts on the item under the point recorded at the last mouse down, not on the
-            ' list's selection. If that click hit empty space, nothing is removed and no question
-            ' is asked.
-            Dim listViewItem As ListViewItem = Me.ListViewWorkPackage.GetItemAt(Me.MouseLocationWorkPackage.X, Me.MouseLocationWorkPackage.Y)
-            If listViewItem IsNot Nothing Then
+            ' Removal acts on the package the last mouse down pressed, whose id MouseDown keeps, so
+            ' a scroll since then does not change it. If that click hit empty space, nothing is
+            ' removed and no question is asked.
+            If Me.Presenter.SelectedWorkPackageId <> -1 Then
                 If System.Windows.Forms.MessageBox.Show("Remove selected data?", "Question", System.Windows.Forms.MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.Yes Then
-                    ' The item's Tag carries the id that the presenter removes and edits by.
-                    Me.Presenter.RemoveWorkPackage(Convert.ToInt32(listViewItem.Tag))
+                    Me.Presenter.RemoveWorkPackage(Me.Presenter.SelectedWorkPackageId)
                     ' The selection is cleared before reloading, so milestones are then requested
                     ' for -1 (no package) rather than for the package just removed.
                     Me.Presenter.SelectedWorkPackageId = -1
+                    ' No package is chosen now, so Remove and Add milestone wait for a new press.
+                    ToolStripButtonRemoveWorkPackageEnabled(False)
+                    ToolStripButtonAddMileStoneEnabled(False)
                     Me.Presenter.RequestAllWorkPackages()
                     Me.Presenter.RequestMilestonesForWorkPackage(Me.Presenter.SelectedWorkPackageId)
                 End If
@@ -69,11 +73,12 @@ Public Class FormTiming_Team
 
     Private Sub ToolStripButtonRemoveMilestone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonRemoveMilestone.Click
         Try
-            Dim listViewItem As ListViewItem = Me.ListViewMilestones.GetItemAt(Me.MouseLocationMilestone.X, Me.MouseLocationMilestone.Y)
-            If listViewItem IsNot Nothing Then
+            ' The milestone the last mouse down pressed, as for packages above.
+            If Me.m_SelectedMilestoneId <> -1 Then
                 If System.Windows.Forms.MessageBox.Show("Remove selected data?", "Question", System.Windows.Forms.MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.Yes Then
-                    Me.Presenter.RemoveMilestone(Convert.ToInt32(listViewItem.Tag))
+                    Me.Presenter.RemoveMilestone(Me.m_SelectedMilestoneId)
                     Me.Presenter.RequestMilestonesForWorkPackage(Me.Presenter.SelectedWorkPackageId)
+                    ToolStripButtonRemoveMileStoneEnabled(False)
                 End If
             End If
         Catch ex As Exception
@@ -86,13 +91,14 @@ Public Class FormTiming_Team
 
     Private Sub ToolStripButtonRemoveTeamMember_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonRemoveTeamMember.Click
         Try
-            ' Unlike work package removal, no selection id is reset here, because the team list
-            ' has no dependent list.
-            Dim listViewItem As ListViewItem = Me.ListViewTeam.GetItemAt(Me.MouseLocationTeamMember.X, Me.MouseLocationTeamMember.Y)
-            If listViewItem IsNot Nothing Then
+            ' The team member the last mouse down pressed, as for packages above. Unlike work
+            ' package removal, no selection id is reset here, because the team list has no
+            ' dependent list.
+            If Me.m_SelectedTeamMemberId <> -1 Then
                 If System.Windows.Forms.MessageBox.Show("Remove selected data?", "Question", System.Windows.Forms.MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.Yes Then
-                    Me.Presenter.RemoveTeamMember(Convert.ToInt32(listViewItem.Tag))
+                    Me.Presenter.RemoveTeamMember(Me.m_SelectedTeamMemberId)
                     Me.Presenter.RequestAllTeamMembers()
+                    ToolStripButtonRemoveTeamMemberEnabled(False)
                 End If
             End If
         Catch ex As Exception
@@ -210,6 +216,7 @@ Public Class FormTiming_Team
             If listViewItem IsNot Nothing Then
                 IsSelected = True
             End If
+            Me.m_SelectedMilestoneId = If(IsSelected, Convert.ToInt32(listViewItem.Tag), -1)
 
             ToolStripButtonRemoveMileStoneEnabled(IsSelected)
         End If
@@ -241,6 +248,7 @@ Public Class FormTiming_Team
             If listViewItem IsNot Nothing Then
                 IsSelected = True
             End If
+            Me.m_SelectedTeamMemberId = If(IsSelected, Convert.ToInt32(listViewItem.Tag), -1)
             ToolStripButtonRemoveTeamMemberEnabled(IsSelected)
         End If
     End Sub

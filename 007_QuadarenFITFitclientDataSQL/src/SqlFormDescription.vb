@@ -41,7 +41,7 @@ Public Class SqlFormDescription
             Dim myCriteria As ICriterion() = {New LikeExpression(FORMNAME_PROPERTY, formName, MatchMode.Exact)}
 
             myFormDescription = m_GenericNhbDao.GetForCriteria(CType(session, SqlSession).Session, myCriteria, myOrders)
-        Catch nhe As RepositoryException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
         Return myFormDescription
@@ -60,7 +60,7 @@ Public Class SqlFormDescription
 
             myFormDescription = m_GenericNhbDao.GetForCriteria(CType(session, SqlSession).Session, myCriterion, myOrder)
 
-        Catch nhe As RepositoryException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
 
@@ -71,7 +71,7 @@ Public Class SqlFormDescription
 
         Try
             m_GenericNhbDao.Delete(CType(session, SqlSession).Session, formDescription)
-        Catch nhe As RepositoryException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
     End Sub
@@ -80,7 +80,7 @@ Public Class SqlFormDescription
 
         Try
             m_GenericNhbDao.SaveOrUpdate(CType(session, SqlSession).Session, formDescription)
-        Catch nhe As RepositoryException
+        Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
     End Sub

@@ -169,7 +169,11 @@ namespace CustomControls
 
 			base.Remove(item);
 
-			OnItemRemoved(new ItemRemovedEventArgs(item, index));
+			// An item that was not in the collection is not reported as removed.
+			if (index >= 0)
+			{
+				OnItemRemoved(new ItemRemovedEventArgs(item, index));
+			}
 		}
 
 		/// <summary>

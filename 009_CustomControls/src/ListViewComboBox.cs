@@ -125,6 +125,22 @@ namespace CustomControls
             setDropDownWindowSize(DropDownWindowSize);
         }
 
+        /// <summary>
+        /// The popup, its list view and both timers go with the control, so no timer fires on it
+        /// once it is disposed.
+        /// </summary>
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing)
+            {
+                m_ToolStripDropDownTimer.Dispose();
+                KeyPressTimer.Dispose();
+                m_ToolStripDropDown.Dispose();
+                m_ListView.Dispose();
+            }
+            base.Dispose(disposing);
+        }
+
         protected override void OnKeyDown(KeyEventArgs e)
         {
             // In virtual mode key handling is left to the list view, so the base handler is

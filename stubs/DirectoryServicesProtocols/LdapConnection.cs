@@ -1,6 +1,7 @@
 // Stand-in for System.DirectoryServices.Protocols under Mono, whose LdapConnection.Bind throws
 // NotImplementedException: only the members VerifyCredentials uses. Bind does a real LDAP
-// simple bind through Novell.Directory.Ldap (shipped with Mono) and throws if it is refused.
+// simple bind through Novell.Directory.Ldap (shipped with Mono), over TLS (LDAPS) when
+// SessionOptions.SecureSocketLayer is set, and throws if it is refused.
 using System.Net;
 using System.Reflection;
 using System.Threading;
@@ -26,6 +27,16 @@ namespace System.DirectoryServices.Protocols
         internal int Port { get; private set; }
     }
 
+    public class LdapSessionOptions
+    {
+        internal LdapSessionOptions()
+        {
+        }
+
+        // Novell checks the server's certificate against Mono's trust store and its host name.
+        public bool SecureSocketLayer { get; set; }
+    }
+
     public class LdapConnection : IDisposable
     {
         readonly LdapDirectoryIdentifier identifier;
@@ -40,10 +51,13 @@ namespace System.DirectoryServices.Protocols
 
         public AuthType AuthType { get; set; }
 
+        public LdapSessionOptions SessionOptions { get; } = new LdapSessionOptions();
+
         // Simple bind as Credential's user name (a DN) with its password; an LdapException
         // (result code 49 for a wrong password) when the directory refuses it.
         public void Bind()
         {
+            connection.SecureSocketLayer = SessionOptions.SecureSocketLayer;
             connection.Connect(identifier.Server, identifier.Port);
             connection.Bind(Novell.Directory.Ldap.LdapConnection.Ldap_V3, Credential.UserName, Credential.Password);
         }
