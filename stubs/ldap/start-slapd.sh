@@ -2,8 +2,8 @@
 # Starts the stand-in for the LDAP directory: Debian's slapd on ldaps://127.0.0.1:PORT (13890
 # unless given), with slapd.conf and the users of directory.ldif (loaded once with slapadd), its
 # data under stubs/run/ (git-ignored). Its certificate, for the names 127.0.0.1 and localhost, is
-# signed by a CA of its own, made once with openssl; cert-sync makes Mono trust that CA for this
-# user. Does nothing if the port already answers.
+# signed by a CA of its own, made once with openssl, which is put in the trust store that Mono's
+# TLS reads for this user. Does nothing if the port already answers.
 set -euo pipefail
 HERE="$(cd "$(dirname "$0")" && pwd)"
 RUN="$(dirname "$HERE")/run"
@@ -25,5 +25,7 @@ fi
 if [ ! -e "$RUN/ldap-data/data.mdb" ]; then
     slapadd -f "$RUN/slapd.conf" -l "$HERE/directory.ldif"
 fi
-cert-sync --quiet --user "$TLS/ca.crt"
+TRUST="${XDG_CONFIG_HOME:-$HOME/.config}/.mono/new-certs/Trust"
+mkdir -p "$TRUST"
+cp "$TLS/ca.crt" "$TRUST/$(openssl x509 -in "$TLS/ca.crt" -noout -subject_hash).0"
 slapd -f "$RUN/slapd.conf" -h "ldaps://127.0.0.1:$PORT/"
