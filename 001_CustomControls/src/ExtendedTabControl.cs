@@ -167,8 +167,7 @@ namespace CustomControls
                 if (GetTabRect(i).Contains(location))
                 {
                     // If so, set the current Tab to this tab.
-                    TabPage tabPage = (TabPage)TabPages[i];
-                    SelectedTab = tabPage;
+                    SelectedTab = TabPages[i];
                     i = TabPages.Count;
                 }
             }

@@ -33,7 +33,7 @@ namespace CustomControls
             Verbs.Add(new DesignerVerb(ADD_EXTENDED_TABPAGE, new EventHandler(OnExtendedTabPageAdded)));
             // The remove verb always acts on the selected tab, not on whichever page was
             // right-clicked.
-            Verbs.Add(new DesignerVerb(REMOVE_SELECTED_TABPAGE, new EventHandler(OnHeaderTabPageRemoved)));
+            Verbs.Add(new DesignerVerb(REMOVE_SELECTED_TABPAGE, new EventHandler(OnSelectedTabPageRemoved)));
 
         }
 
@@ -61,7 +61,7 @@ namespace CustomControls
             AddTabPage(designerHost, ADD_EXTENDED_TABPAGE, EXTENDED_TABPAGE, extendedTabPage);
         }
 
-        void OnHeaderTabPageRemoved(object sender, EventArgs e)
+        void OnSelectedTabPageRemoved(object sender, EventArgs e)
         {
             // With no pages there is nothing to remove; SelectedTab would be null and
             // DestroyComponent would fail.
@@ -89,7 +89,7 @@ namespace CustomControls
         /// present, the new page gets headerTabPage3. ContainsKey matches on Name, while the result
         /// is written to Text.
         /// </summary>
-        private void AddTabPage(IDesignerHost designerHost, string transactionName, string headerName , ITabPage tabpage )
+        private void AddTabPage(IDesignerHost designerHost, string transactionName, string namePrefix , ITabPage tabpage )
         {
             DesignerTransaction designerTransaction = designerHost.CreateTransaction(transactionName);
             bool available = false;
@@ -98,10 +98,10 @@ namespace CustomControls
             while (!available)
             {
                 counter++;
-                available = !m_ExtendedTabControl.TabPages.ContainsKey(GetKey(headerName, counter.ToString()));
+                available = !m_ExtendedTabControl.TabPages.ContainsKey(GetKey(namePrefix, counter.ToString()));
             }
 
-            tabpage.Text = GetKey(headerName, counter.ToString());            
+            tabpage.Text = GetKey(namePrefix, counter.ToString());            
             m_ChangeService.OnComponentChanging(m_ExtendedTabControl, null);
             m_ExtendedTabControl.TabPages.Add((TabPage)tabpage);
             m_ChangeService.OnComponentChanged(m_ExtendedTabControl, null, null, null);
@@ -157,9 +157,8 @@ namespace CustomControls
                    if (m_ExtendedTabControl.GetTabRect(i).Contains(p))
                      {
                        // If so, set the current Tab to this tab.
-                       ITabPage tabPage = (ITabPage)m_ExtendedTabControl.TabPages[i];
                        m_ChangeService.OnComponentChanging(m_ExtendedTabControl, null);
-                       m_ExtendedTabControl.SelectedTab = (TabPage)tabPage;
+                       m_ExtendedTabControl.SelectedTab = m_ExtendedTabControl.TabPages[i];
                        m_ChangeService.OnComponentChanged(m_ExtendedTabControl, null, null, null);
                        // Setting i to Count stops the loop after the first tab that matches.
                        i = m_ExtendedTabControl.TabPages.Count;                      

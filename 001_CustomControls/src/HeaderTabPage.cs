@@ -180,8 +180,7 @@ namespace CustomControls
             {
                 // The pin click goes to a static dispatcher, not to an instance event, so every
                 // subscriber gets clicks from all header pages.
-                PushPinClickEvent pushPinClickEvent  = new PushPinClickEvent(this);             
-                DispatcherPushPinClickEvent.sendPushPinClickEvent(pushPinClickEvent);
+                DispatcherPushPinClickEvent.sendPushPinClickEvent(new PushPinClickEvent(this));
                 HideHighLightRectangle();
                 // Returning here means a point in both rectangles acts only as a pin click.
                 return;
@@ -221,7 +220,7 @@ namespace CustomControls
 
         public void HideHighLightRectangle()
         {
-            m_HighLightRectangle = new Rectangle(0, 0, 0, 0);
+            m_HighLightRectangle = Rectangle.Empty;
         }
 
         [DefaultValue(false)]        
