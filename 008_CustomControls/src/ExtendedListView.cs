@@ -36,7 +36,7 @@ namespace CustomControls
 
 		
 		// Private constants
-		private const int WM_SCROLL = 0x0115;
+		private const int WM_VSCROLL = 0x0115;
 		private const int HDI_FORMAT = 0x0004; //Turn on HDF... flags
 		private const int HDF_SORTUP = 0x0400; //The list items are in increasing order
 		private const int HDF_SORTDOWN = 0x0200; //The list items are in decreasing order
@@ -89,15 +89,15 @@ namespace CustomControls
 		private static extern IntPtr SendMessage(IntPtr hWnd, uint Msg, IntPtr wParam, IntPtr lparam);
 
 		/// <summary>
-		/// LVCOLUMN 
+		/// HDITEM 
 		/// </summary>
-		private struct LVCOLUMN
+		private struct HDITEM
 		{
 			// Masque pour indiquer les champs valides.
 			public int mask;
 
-			// Size of col in pixels if width is set.
-			public int cx;
+			// Width of the item in pixels if width is set.
+			public int cxy;
 
 			// Column "Header" Name.
 			[MarshalAs(UnmanagedType.LPTStr)]
@@ -109,11 +109,11 @@ namespace CustomControls
 			// Max Length Of Column "Header" Name.
 			public int cchTextMax;
 
-			// Column Text Format (LVCFMT_LEFT=0x0,LVCFMT_RIGHT=0x1,LVCFMT_CENTER=0x2).
+			// Item Format (HDF_LEFT=0x0,HDF_RIGHT=0x1,HDF_CENTER=0x2, and the HDF_SORT... flags).
 			public int fmt;
 
-			// SubItem To Get Info For.
-			public int iSubItem;
+			// Application-defined item data.
+			public int lParam;
 
 			// Image To Use.
 			public int iImage;
@@ -123,15 +123,15 @@ namespace CustomControls
 		};
 
 		/// <summary>
-		///   Declaration of SendMessageLVCOLUMN to get and set the column header format.
+		///   Declaration of SendMessageHDITEM to get and set the column header format.
 		/// </summary>
 		/// <param name="hWnd"></param>
 		/// <param name="Msg"></param>
 		/// <param name="wParam"></param>
-		/// <param name="lPLVCOLUMN"></param>
+		/// <param name="headerItem"></param>
 		/// <returns>IntPtr</returns>
 		[DllImport("user32.dll", EntryPoint = "SendMessage")]
-		private static extern IntPtr SendMessageLVCOLUMN(IntPtr hWnd, int Msg, IntPtr wParam, ref LVCOLUMN lPLVCOLUMN);
+		private static extern IntPtr SendMessageHDITEM(IntPtr hWnd, int Msg, IntPtr wParam, ref HDITEM headerItem);
 		#endregion[sendMessage implementation for column headers]
 		#region[InitializeComponent]
 		/// <summary>
@@ -411,33 +411,33 @@ namespace CustomControls
 		private void SetSortIcon(int ColumnIndex, System.Windows.Forms.SortOrder Order)
 		{
 			// get the header's HWND
-			IntPtr LVhWnd = SendMessage(this.Handle, Convert.ToUInt32(LVM_GETHEADER), IntPtr.Zero, IntPtr.Zero);
+			IntPtr headerHandle = SendMessage(this.Handle, Convert.ToUInt32(LVM_GETHEADER), IntPtr.Zero, IntPtr.Zero);
 
 			// get the current Column info for the header in question
 			IntPtr wParam = new IntPtr(ColumnIndex);
-			LVCOLUMN lvCol = new LVCOLUMN();
-			lvCol.mask = HDI_FORMAT;
+			HDITEM headerItem = new HDITEM();
+			headerItem.mask = HDI_FORMAT;
 			// Reads the current format first so that only the sort bits change and alignment and
 			// other flags keep their values.
-			SendMessageLVCOLUMN(LVhWnd, HDM_GETITEM, wParam, ref lvCol);
+			SendMessageHDITEM(headerHandle, HDM_GETITEM, wParam, ref headerItem);
 
 			switch (Order)
 			{
 				case SortOrder.Ascending:
-					lvCol.fmt &= ~HDF_SORTDOWN;
-					lvCol.fmt |= HDF_SORTUP;
+					headerItem.fmt &= ~HDF_SORTDOWN;
+					headerItem.fmt |= HDF_SORTUP;
 					break;
 				case SortOrder.Descending:
-					lvCol.fmt &= ~HDF_SORTUP;
-					lvCol.fmt |= HDF_SORTDOWN;
+					headerItem.fmt &= ~HDF_SORTUP;
+					headerItem.fmt |= HDF_SORTDOWN;
 					break;
 				case SortOrder.None:
-					lvCol.fmt &= ~(HDF_SORTDOWN | HDF_SORTUP);
+					headerItem.fmt &= ~(HDF_SORTDOWN | HDF_SORTUP);
 					break;
 			}
 
 			// set the new Column info for the header in question
-			SendMessageLVCOLUMN(LVhWnd, HDM_SETITEM, wParam, ref lvCol);
+			SendMessageHDITEM(headerHandle, HDM_SETITEM, wParam, ref headerItem);
 		}
 		#endregion
 		#region [-> SetSmallImageList]
@@ -477,9 +477,7 @@ namespace CustomControls
 				}
 			}
 
-			// Returns a new list built from the results, so changes to it do not reach the
-			// control.
-			return  new List<int>(list);
+			return list;
 		}
 
 		#endregion
@@ -499,7 +497,7 @@ namespace CustomControls
 				}
 			}
 
-			return new List<FourStateListViewItem>(list);
+			return list;
 		}
 
 		#endregion
@@ -536,7 +534,7 @@ namespace CustomControls
 			// The base handles the message first; the scroll check runs only afterwards.
 			base.WndProc(ref m);
 
-			if (m.Msg.Equals(WM_SCROLL))
+			if (m.Msg.Equals(WM_VSCROLL))
 			{
 				OnMouseScroll(new ScrollEventArgs((ScrollEventType)m.WParam.ToInt32(), 0));
 			}
@@ -566,9 +564,7 @@ namespace CustomControls
 			}
 			else
 			{
-				FourStateListViewItem fourStatelistViewItem = FourStateListViewItem.InitializeSubItems(Columns.Count);
-
-				e.Item = fourStatelistViewItem;
+				e.Item = FourStateListViewItem.InitializeSubItems(Columns.Count);
 			}
 		}
 		#endregion

@@ -51,13 +51,10 @@ namespace CustomControls
 		///
 		public FourStateListViewItem Add(FourStateListViewItem value)
 		{
-			ListViewItem listViewItem = base.Add(value);
+			base.Add(value);
+			OnItemAdded(new ItemAddedEventArgs(value));
 
-			// The base returns the same instance it was given, so this cast always succeeds.
-			FourStateListViewItem item = (FourStateListViewItem)listViewItem;
-			OnItemAdded(new ItemAddedEventArgs(item));
-
-			return item;
+			return value;
 		}
 
 		/// <summary>
@@ -74,12 +71,10 @@ namespace CustomControls
 			// -1 None.
 			FourStateListViewItem newItem = new FourStateListViewItem(text, imageIndex);
 			newItem.Name = key;
-			ListViewItem listViewItem = base.Add(newItem);
+			base.Add(newItem);
+			OnItemAdded(new ItemAddedEventArgs(newItem));
 
-			FourStateListViewItem item = (FourStateListViewItem)listViewItem;
-			OnItemAdded(new ItemAddedEventArgs(item));
-
-			return item;
+			return newItem;
 		}
 
 		/// <summary>
@@ -96,12 +91,10 @@ namespace CustomControls
 			FourStateListViewItem newItem = new FourStateListViewItem(text);
 			newItem.Name = key;
 			newItem.ImageKey = imageKey;
-			ListViewItem listViewItem = base.Add(newItem);
+			base.Add(newItem);
+			OnItemAdded(new ItemAddedEventArgs(newItem));
 
-			FourStateListViewItem item = (FourStateListViewItem)listViewItem;
-			OnItemAdded(new ItemAddedEventArgs(item));
-
-			return item;
+			return newItem;
 		}
 
 		/// <summary>
@@ -112,12 +105,11 @@ namespace CustomControls
 		///
 		public FourStateListViewItem Add(string text)
 		{
-			ListViewItem listViewItem = base.Add(new FourStateListViewItem(text));
+			FourStateListViewItem newItem = new FourStateListViewItem(text);
+			base.Add(newItem);
+			OnItemAdded(new ItemAddedEventArgs(newItem));
 
-			FourStateListViewItem item = (FourStateListViewItem)listViewItem;
-			OnItemAdded(new ItemAddedEventArgs(item));
-
-			return item;
+			return newItem;
 		}
 
 		/// <summary>
@@ -129,12 +121,11 @@ namespace CustomControls
 		///
 		public FourStateListViewItem Add(string text, int imageIndex)
 		{
-			ListViewItem listViewItem = base.Add(new FourStateListViewItem(text, imageIndex));
+			FourStateListViewItem newItem = new FourStateListViewItem(text, imageIndex);
+			base.Add(newItem);
+			OnItemAdded(new ItemAddedEventArgs(newItem));
 
-			FourStateListViewItem item = (FourStateListViewItem)listViewItem;
-			OnItemAdded(new ItemAddedEventArgs(item));
-
-			return item;
+			return newItem;
 		}
 
 		/// <summary>
@@ -148,12 +139,10 @@ namespace CustomControls
 		{
 			FourStateListViewItem newItem = new FourStateListViewItem(text);
 			newItem.ImageKey = imageKey;
-			ListViewItem listViewItem = base.Add(newItem);
+			base.Add(newItem);
+			OnItemAdded(new ItemAddedEventArgs(newItem));
 
-			FourStateListViewItem item = (FourStateListViewItem)listViewItem;
-			OnItemAdded(new ItemAddedEventArgs(item));
-
-			return item;
+			return newItem;
 		}
 	
 		/// <summary>

@@ -33,7 +33,7 @@ namespace CustomControls
    {
     FourStateListViewItem item = (FourStateListViewItem) value;
     Type[] types = null;
-    object[] objArr = null;
+    object[] constructorArguments = null;
     string[] items = null;
     int index;
 
@@ -52,19 +52,19 @@ namespace CustomControls
       types = new Type[] { typeof(string[]), typeof(int) };
 						// The image index is written out; the constructor maps it back to the
 						// check state when the generated code runs.
-						objArr = new object[] { items, item.ImageIndex };
+						constructorArguments = new object[] { items, item.ImageIndex };
      }
      else
      {
 						types = new Type[] { typeof(string[]), typeof(int), typeof(Color), typeof(Color), typeof(Font) };
-						objArr = new object[] { items, item.ImageIndex, item.ForeColor, item.BackColor, item.Font };
+						constructorArguments = new object[] { items, item.ImageIndex, item.ForeColor, item.BackColor, item.Font };
      }
 
     }
     else
     {
-     // An empty type array selects the parameterless constructor; objArr stays null for no
-     // arguments.
+     // An empty type array selects the parameterless constructor; constructorArguments stays
+     // null for no arguments.
      types = new Type[0];
     }
 
@@ -74,7 +74,7 @@ namespace CustomControls
     {
      // False marks the description as incomplete, so the designer may also write out properties
      // beyond the constructor arguments.
-     return new InstanceDescriptor(constructor, objArr, false);
+     return new InstanceDescriptor(constructor, constructorArguments, false);
     }
    }
    return base.ConvertTo(context, culture, value, destinationType);
@@ -122,9 +122,7 @@ namespace CustomControls
 
 		protected override Type[] CreateNewItemTypes()
 		{
-			Type[] objTypes = new Type[1];
-			objTypes[0] = typeof(FourStateListViewItem);  
-			return objTypes;
+			return new Type[] { typeof(FourStateListViewItem) };
 		} 
 	}
 	#endregion
