@@ -22,7 +22,7 @@ namespace CustomControls
     {
         public delegate void ChangedSelection (object sender, EventArgs e);
         public delegate void DropDownHandler(object sender, EventArgs e);
-        private const int WM_SCROLL = 0x115;
+        private const int WM_VSCROLL = 0x115;
         /// <summary>
         /// Milliseconds of keyboard idle time after which the collected search string is discarded.
         /// </summary>
@@ -43,9 +43,9 @@ namespace CustomControls
         private Timers.Timer m_ToolStripDropDownTimer = null;
         private bool m_IsDropDown = false;
         private bool m_IsToolStripDropDownClosedTimerRunning = false;
-        private Rectangle m_LabelRectangle = new Rectangle(0, 0, 0, 0);
+        private Rectangle m_LabelRectangle = Rectangle.Empty;
         private Size m_DropDownWindowSize = new Size(300, 200);
-        private Size m_MinimumSize = new Size(0, 0);
+        private Size m_MinimumSize = Size.Empty;
         private Int32 m_ToolStripDropDownClosedTimeCounter = 0;
         private Int32 m_DefaultHeight = 21;
         private Int32 m_CalculatedHeight = 0;
@@ -361,7 +361,7 @@ namespace CustomControls
             m_ListViewHost.Height = size.Height;
             m_ToolStripDropDown.Width = size.Width;
             m_ToolStripDropDown.Height = size.Height;
-            m_ListView.Size = new Size(size.Width, size.Height);
+            m_ListView.Size = size;
         }
 
         private void CloseToolStripDropDown()
@@ -453,9 +453,9 @@ namespace CustomControls
                 KeyPressTimer.Start();
                 IsTimerRunning = true;
             }
-            // Enter (character 13) picks the item last reported by ItemSelectionChanged and closes
-            // the popup; it is still added to the search string.
-            if (Convert.ToInt32(e.KeyChar) == 13)
+            // Enter picks the item last reported by ItemSelectionChanged and closes the popup; it
+            // is still added to the search string.
+            if (e.KeyChar == (char)Keys.Enter)
             {
                 CloseToolStripDropDown();
             }
@@ -524,12 +524,9 @@ namespace CustomControls
         //Handler of ListView's MouseMove event
         private void OnListView_MouseMove(object sender, MouseEventArgs e)
         {
-            ListViewItem selItem = null;
             if (ListView.Items.Count > 0)
             {
-                Point pt = new Point(e.X, e.Y);
-                ListViewHitTestInfo Item = m_ListView.HitTest(pt);
-                selItem = Item.Item;
+                ListViewItem selItem = m_ListView.HitTest(e.Location).Item;
                 if (selItem != null)
                 {
                     MouseOverIndex = selItem.Index;
@@ -579,7 +576,7 @@ namespace CustomControls
         {
             base.WndProc(ref m);
             // Checked after base processing so the control repaints once scrolling ends.
-            if (m.Msg.Equals(WM_SCROLL))
+            if (m.Msg.Equals(WM_VSCROLL))
             {
                 OnMouseScroll(new ScrollEventArgs((ScrollEventType)m.WParam.ToInt32(), 0));
             }
