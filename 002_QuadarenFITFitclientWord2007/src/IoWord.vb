@@ -134,14 +134,11 @@ Public Class IoWord
 
     Private Function FindMainDocumentPartElements(ByVal find As String) As IList(Of OpenXmlElement)
         Dim openXmlElementList As IList(Of OpenXmlElement) = New List(Of OpenXmlElement)
-        Dim index As Integer = -1
-        Dim previous As OpenXmlElement = Nothing
         ' The document's first child is taken to be the body, and only its direct children are
         ' examined.
         Dim currentOpenXmlElement As IEnumerator(Of OpenXmlElement) = _
             WordDocument.MainDocumentPart.Document.FirstChild.ChildElements.GetEnumerator()
         While currentOpenXmlElement.MoveNext()
-            index += 1
             ' InnerText includes all descendant text, so a placeholder inside a table or split
             ' across runs matches the whole top-level element. An empty find matches every
             ' element.
@@ -153,26 +150,26 @@ Public Class IoWord
     End Function
 
     Private Function CreateTable(ByVal tableData As WordTableData) As Table
-        Dim borderColorValue As EnumValue(Of BorderValues) = BorderValues.Single
+        Dim borderStyleValue As EnumValue(Of BorderValues) = BorderValues.Single
         ' Border size is in eighths of a point, so 6 gives a 0.75 pt line.
         Dim borderSizeValue As UInt32Value = 6
         Dim tableTopBorder As New TopBorder()
-        tableTopBorder.Val = borderColorValue
+        tableTopBorder.Val = borderStyleValue
         tableTopBorder.Size = borderSizeValue
         Dim tableBottomBorder As New BottomBorder()
-        tableBottomBorder.Val = borderColorValue
+        tableBottomBorder.Val = borderStyleValue
         tableBottomBorder.Size = borderSizeValue
         Dim tableLeftBorder As New LeftBorder()
-        tableLeftBorder.Val = borderColorValue
+        tableLeftBorder.Val = borderStyleValue
         tableLeftBorder.Size = borderSizeValue
         Dim tableRightBorder As New RightBorder()
-        tableRightBorder.Val = borderColorValue
+        tableRightBorder.Val = borderStyleValue
         tableRightBorder.Size = borderSizeValue
         Dim tableInsideHorizontalBorder As New InsideHorizontalBorder()
-        tableInsideHorizontalBorder.Val = borderColorValue
+        tableInsideHorizontalBorder.Val = borderStyleValue
         tableInsideHorizontalBorder.Size = borderSizeValue
         Dim tableInsideVerticalBorder As New InsideVerticalBorder()
-        tableInsideVerticalBorder.Val = borderColorValue
+        tableInsideVerticalBorder.Val = borderStyleValue
         tableInsideVerticalBorder.Size = borderSizeValue
 
         ' In the order the schema gives: top, left, bottom, right, then the inside borders.
@@ -194,10 +191,10 @@ Public Class IoWord
             Dim run1 As Run = New Run()
             Dim run1Properties1 As RunProperties = New RunProperties()
             Dim tcPr As TableCellProperties = New TableCellProperties()
-            Dim text3 As Text = New Text()
+            Dim headerText As Text = New Text()
             Dim bold1 As Bold = New Bold()
 
-            text3.Text = currentTableHeader.Current
+            headerText.Text = currentTableHeader.Current
             Dim shading1 As Shading = New Shading
             ' A plain fill: the pattern is required, and the fill is hex without a leading #.
             shading1.Val = ShadingPatternValues.Clear
@@ -207,7 +204,7 @@ Public Class IoWord
             tcPr.Append(shading1)
             run1Properties1.Append(bold1)
             run1.Append(run1Properties1)
-            run1.Append(text3)
+            run1.Append(headerText)
             paragraph1.Append(run1)
             ' The cell's properties come before its paragraph, as the schema orders them.
             headerCell.Append(tcPr)
@@ -283,8 +280,7 @@ Public Class IoWord
                     Case AbstractWordData.WordDataType.WordTable
                         ' find placeholder and replace with table 
                         Dim tableData As WordTableData = DirectCast(currentWordData.Current, WordTableData)
-                        Dim newTable As Table
-                        newTable = CreateTable(tableData)
+                        Dim newTable As Table = CreateTable(tableData)
                         FindAndReplacePlaceHolder(currentWordData.Current.SearchValue, newTable)
                 End Select
             End While
