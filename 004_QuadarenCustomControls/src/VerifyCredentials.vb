@@ -144,7 +144,7 @@ Public Class VerifyCredentials
     End Function
 
     Private Function VerifyUserNameAndPassword(ByVal servername As String, _
-            ByVal port As String, ByVal username As String, _
+            ByVal port As String, ByVal userDn As String, _
             ByVal password As String) As Boolean
         Dim success As Boolean
         Dim connection As LdapConnection = Nothing
@@ -155,7 +155,7 @@ Public Class VerifyCredentials
             connection = New LdapConnection( _
                 New LdapDirectoryIdentifier(String.Format("{0}:{1}", _
                         servername, port)))
-            connection.Credential = New NetworkCredential(username, password)
+            connection.Credential = New NetworkCredential(userDn, password)
             connection.AuthType = AuthType.Basic
             ' A basic bind sends the password as it is, so the connection is encrypted (LDAPS).
             connection.SessionOptions.SecureSocketLayer = True
