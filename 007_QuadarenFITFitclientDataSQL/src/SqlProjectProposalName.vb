@@ -18,8 +18,7 @@ Public Class SqlProjectProposalName
     ''' </summary>
     Public Function GetAllProjectProposalNames(ByVal session As ISessionDao) As System.Collections.Generic.IList(Of ProjectProposalName) Implements Business.IProjectProposalNameDao.GetAllProjectProposalNames
 
-        Dim myProjectProposalNames = m_GenericNhbDao.GetAll(CType(session, SqlSession).Session)
-        Return myProjectProposalNames
+        Return m_GenericNhbDao.GetAll(CType(session, SqlSession).Session)
 
     End Function
 

@@ -47,17 +47,17 @@ Public Class SqlRevisionStatus
     End Function
 
     Public Function GetRevisionStatusByName(ByVal session As ISessionDao, ByVal name As String) As System.Collections.Generic.IList(Of RevisionStatus) Implements Business.IRevisionStatusDao.GetRevisionStatusByName
-        Dim myRevisionStatusDescription As IList(Of RevisionStatus)
+        Dim myRevisionStatuses As IList(Of RevisionStatus)
 
         Try
             Dim myOrders As Order() = {New Order(NAME_PROPERTY, True)}
             ' Exact match on Name; % or _ in name still act as LIKE wildcards.
             Dim myCriteria As ICriterion() = {New LikeExpression(NAME_PROPERTY, name, MatchMode.Exact)}
 
-            myRevisionStatusDescription = m_GenericNhbDao.GetForCriteria(CType(session, SqlSession).Session, myCriteria, myOrders)
+            myRevisionStatuses = m_GenericNhbDao.GetForCriteria(CType(session, SqlSession).Session, myCriteria, myOrders)
         Catch nhe As HibernateException
             Throw New RepositoryException(nhe.Message, nhe.InnerException)
         End Try
-        Return myRevisionStatusDescription
+        Return myRevisionStatuses
     End Function
 End Class
