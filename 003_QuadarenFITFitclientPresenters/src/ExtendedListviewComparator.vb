@@ -51,24 +51,24 @@ Public Class ExtendedListviewComparator
         Dim value As Int32
 
         ' local variables
-        Dim text1 As String = String.Empty
-        Dim text2 As String = String.Empty
+        Dim xText As String = String.Empty
+        Dim yText As String = String.Empty
 
         ' A missing item, or one with too few subitems, sorts as empty text, so in ascending order
         ' it comes before any non-empty text.
         If Not x Is Nothing AndAlso x.SubItems.Count > Me.ColumnIndex Then
 
-            text1 = x.SubItems(Me.ColumnIndex).Text
+            xText = x.SubItems(Me.ColumnIndex).Text
         End If
 
         If Not y Is Nothing AndAlso y.SubItems.Count > Me.ColumnIndex Then
 
             ' gets the second item's text
-            text2 = y.SubItems(Me.ColumnIndex).Text
+            yText = y.SubItems(Me.ColumnIndex).Text
         End If
 
         ' compares the two texts, given the current sort object
-        value = m_Comparer.Compare(text1, text2)
+        value = m_Comparer.Compare(xText, yText)
 
         ' shifts the result depending on sort order
         If Me.Order = SortOrder.Descending Then

@@ -18,12 +18,12 @@ Public Interface IViewFormTeamMemberEditor
     ''' The team member and report-to lists take a whole list per call, while the role list
     ''' takes one item.
     ''' </summary>
-    Sub AddToListViewComboBoxTeamMember(ByVal fourStateListViewItem As System.Collections.Generic.IList(Of FourStateListViewItem))
+    Sub AddToListViewComboBoxTeamMember(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of FourStateListViewItem))
 
     Sub ClearListViewComboBoxRole()
     Sub AddToListViewComboBoxRole(ByVal fourStateListViewItem As FourStateListViewItem)
 
     Sub ClearListViewComboBoxReportTo()
-    Sub AddToListViewComboBoxReportTo(ByVal fourStateListViewItem As System.Collections.Generic.IList(Of FourStateListViewItem))
+    Sub AddToListViewComboBoxReportTo(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of FourStateListViewItem))
 
 End Interface

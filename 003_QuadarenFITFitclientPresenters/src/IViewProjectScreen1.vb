@@ -29,7 +29,7 @@ Public Interface IViewProjectScreen1
     ''' Category and revision status take one item per call; every other pick-list here takes a
     ''' whole list.
     ''' </summary>
-    Sub AddToListViewComboBoxCategory(ByVal fourStateListViewItems As CustomControls.FourStateListViewItem)
+    Sub AddToListViewComboBoxCategory(ByVal fourStateListViewItem As CustomControls.FourStateListViewItem)
 
     Sub ClearListViewComboBoxSubCategory()
     Sub AddToListViewComboBoxSubCategory(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of CustomControls.FourStateListViewItem))
@@ -44,6 +44,6 @@ Public Interface IViewProjectScreen1
     Sub AddToListViewComboBoxCoordinator(ByVal fourStateListViewItems As System.Collections.Generic.IList(Of CustomControls.FourStateListViewItem))
 
     Sub ClearListViewComboBoxRevisionStatus()
-    Sub AddToListViewComboBoxRevisionStatus(ByVal fourStateListViewItems As CustomControls.FourStateListViewItem)
+    Sub AddToListViewComboBoxRevisionStatus(ByVal fourStateListViewItem As CustomControls.FourStateListViewItem)
 
 End Interface

@@ -18,7 +18,7 @@ Public Class PanelAndToollStripManager
         parent.GetChildPanel.Controls.Add(child.GetMainPanel)
         ' Copies the child's scroll minimum so the parent's child panel can scroll over the
         ' child's full size.
-        parent.GetChildPanel.AutoScrollMinSize = New Size(child.GetMainPanel.AutoScrollMinSize.Width, child.GetMainPanel.AutoScrollMinSize.Height)
+        parent.GetChildPanel.AutoScrollMinSize = child.GetMainPanel.AutoScrollMinSize
 
     End Sub
 

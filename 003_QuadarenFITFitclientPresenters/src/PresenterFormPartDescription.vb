@@ -113,9 +113,8 @@ Public Class PresenterFormPartDescription
     ''' <param name="sender">Sender of the event</param>
     ''' <param name="e">Name of the child name</param>
     Private Sub OpenPartDescriptionEditorView(ByVal sender As Object, ByVal e As OpenEditorViewEvent(Of DataHolders.FormDescription))
-        Dim name As String = e.Name
         ' Names other than PART_DESCRIPTION_EDITOR are ignored.
-        Select Case name
+        Select Case e.Name
             Case PART_DESCRIPTION_EDITOR
                 Me.View.CreatePartDescriptionEditor(e.SelectedData)
                 ' Each open replaces the dictionary entry with the newly created editor, so

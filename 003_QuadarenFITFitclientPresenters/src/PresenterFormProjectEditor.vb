@@ -239,8 +239,8 @@ Public Class PresenterFormProjectEditor
     ''' <param name="sender">sender type SubEditorOpened</param>
     ''' <param name="e">Custom event arguments</param>
     Private Sub SubEditorOpened(ByVal sender As Object, ByVal e As SubEditorOpenedEvent)
-        ' The button state follows e.Opened directly.
-        Me.EnableToolStripButtonsSaveAndCancel(e.Opened)
+        ' The button state follows e.Closed directly.
+        Me.EnableToolStripButtonsSaveAndCancel(e.Closed)
     End Sub
 
     ''' <summary>

@@ -149,7 +149,7 @@ Public Class PresenterFormProjectScreen1
                     If addStatus = True Then
                         Dim item As New CustomControls.FourStateListViewItem
                         item.Text = status.Name
-                        ' The Tag holds the status Id, matching the revisionId later passed to
+                        ' The Tag holds the status Id, matching the statusId later passed to
                         ' UpdateCurrentRevisionStatus.
                         item.Tag = status.Id
                         ScreenView.AddToListViewComboBoxRevisionStatus(item)
@@ -331,13 +331,13 @@ Public Class PresenterFormProjectScreen1
     ''' <summary>
     ''' Updates current revision (state)
     ''' </summary>
-    Public Sub UpdateCurrentRevisionStatus(ByVal revisionName As String, ByVal revisionId As Integer)
+    Public Sub UpdateCurrentRevisionStatus(ByVal statusName As String, ByVal statusId As Integer)
         Try
             ' A new RevisionStatus carrying only Id and Name is built from the view's values. No
             ' lookup confirms that they belong together.
             Dim newRevisionStatus As New RevisionStatus
-            newRevisionStatus.Id = revisionId
-            newRevisionStatus.Name = revisionName
+            newRevisionStatus.Id = statusId
+            newRevisionStatus.Name = statusName
 
             TaskProjectProposalRevision.Instance.UpdateRevisionStatus(newRevisionStatus)
         Catch ex As Exception

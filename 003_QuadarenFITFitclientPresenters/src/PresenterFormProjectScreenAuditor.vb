@@ -71,12 +71,12 @@ Public Class PresenterFormProjectScreenAuditor
         End Try
     End Sub
 
-    Public Sub UpdateRevisionStatus(ByVal revisionName As String, ByVal revisionId As Integer)
+    Public Sub UpdateRevisionStatus(ByVal statusName As String, ByVal statusId As Integer)
         Try
             ' Only Id and Name are set on the status passed to the business layer.
             Dim revisionStatus As New Business.DataHolders.RevisionStatus
-            revisionStatus.Id = revisionId
-            revisionStatus.Name = revisionName
+            revisionStatus.Id = statusId
+            revisionStatus.Name = statusName
             Business.TaskProjectProposalRevision.Instance.UpdateRevisionStatus(revisionStatus)
             ' Every status change also records the selection's auditor as the reviser.
             Business.TaskProjectProposalRevision.Instance.UpdateRevisedBy(Business.TaskProjectProposalRevision.Instance.GetSelection.Auditor.ToString())

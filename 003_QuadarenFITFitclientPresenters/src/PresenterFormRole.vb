@@ -72,8 +72,7 @@ Public Class PresenterFormRole
     End Sub
 
     Private Sub OpenRoleEditorView(sender As Object, e As OpenEditorViewEvent(Of Business.DataHolders.Role))
-        Dim name As String = e.Name
-        Select Case name
+        Select Case e.Name
             Case ROLE_EDITOR
                 View.CreateRoleEditor(e.SelectedData)
                 ' Overwrites any earlier editor entry, so the dictionary holds the newest editor.

@@ -7,7 +7,7 @@ Public Class PresenterFormSubCategoryEditor
     Sub New(ByVal view As IViewFormSubCategoryEditor)
         Try
             Me.View = view
-            Dim categories As IList(Of Business.DataHolders.Category) = Business.TaskCategory.Instance.GetAllCategories()
+            Business.TaskCategory.Instance.GetAllCategories()
         Catch ex As Exception
             Throw New Exception(ex.Message)
         End Try

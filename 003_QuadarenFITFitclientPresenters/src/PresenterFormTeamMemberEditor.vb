@@ -54,10 +54,10 @@ Public Class PresenterFormTeamMemberEditor
         Task.UpdateEmailAddress(emailAddress)
     End Sub
 
-    Public Sub UpdateReportTo(ByVal employeeId As Integer)
+    Public Sub UpdateReportTo(ByVal teamMemberId As Integer)
         ' Report-to is resolved by id among the team members of the current revision, not
         ' among employees.
-        Dim teamMember As DataHolders.TeamMember = TaskProjectProposalRevision.Instance.GetTeamMemberById(employeeId)
+        Dim teamMember As DataHolders.TeamMember = TaskProjectProposalRevision.Instance.GetTeamMemberById(teamMemberId)
         Task.UpdateReportTo(teamMember)
     End Sub
 

@@ -4,20 +4,20 @@
 Public Class SubEditorOpenedEvent
     Inherits EventArgs
 
-    Private m_Opened As Boolean
+    Private m_Closed As Boolean
 
-    Public Sub New(ByVal opened As Boolean)
+    Public Sub New(ByVal closed As Boolean)
 
-        Me.Opened = opened
+        Me.Closed = closed
 
     End Sub
 
-    Public Property Opened() As Boolean
+    Public Property Closed() As Boolean
         Get
-            Return m_Opened
+            Return m_Closed
         End Get
         Private Set(ByVal value As Boolean)
-            m_Opened = value
+            m_Closed = value
         End Set
     End Property
 
