@@ -96,12 +96,12 @@ Public Class FormCategoryOverview
 
     Private Sub ListViewSubCategory_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListViewSubCategory.MouseDown
         MouseLocationSubCategory = e.Location
-        Dim categoryItemSelected As Boolean
+        Dim subCategoryItemSelected As Boolean
         Dim clickedItem As ListViewItem = ListViewSubCategory.GetItemAt(MouseLocationSubCategory.X, MouseLocationSubCategory.Y)
-        If clickedItem IsNot Nothing Then categoryItemSelected = True
+        If clickedItem IsNot Nothing Then subCategoryItemSelected = True
         ' -1 means no subcategory is pressed, as for categories.
         SelectedSubCategoryId = If(clickedItem IsNot Nothing, Convert.ToInt32(clickedItem.Tag), -1)
-        ToolStripButtonRemoveSubCategoryEnabled(categoryItemSelected)
+        ToolStripButtonRemoveSubCategoryEnabled(subCategoryItemSelected)
     End Sub
 
     Private Sub SortListViewCategory(ByVal sender As Object, ByVal e As SortVirtualExtendedListviewEventArgs) Handles ListViewCategory.SortVirtualExtendedListview

@@ -77,10 +77,6 @@ Public Class FormOverview
         Try
             Cursor.Current = Cursors.WaitCursor
 
-            Dim projectNameItem As ListViewItem = ListViewName.GetItemAt(MouseLocationName.X, MouseLocationName.Y)
-            Dim projectName As ProjectProposalName = New ProjectProposalName
-            projectName.Id = Convert.ToInt32(projectNameItem?.Tag)
-            projectName.Name = projectNameItem?.Text
             ' This uses the point stored by ListViewRevision_MouseDown. A double click on empty
             ' space finds no item, and no editor opens.
             Dim projectRevisionItem As ListViewItem = ListViewRevision.GetItemAt(MouseLocationRevision.X, MouseLocationRevision.Y)

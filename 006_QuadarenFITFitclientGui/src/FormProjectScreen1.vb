@@ -97,8 +97,7 @@ Public Class FormProjectScreen1
     Private Sub ListViewComboBoxCategory_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewComboBoxCategory.SelectionChanged
         Try
             Dim item = ListViewComboBoxCategory.SelectedListViewitem
-            Dim selectedCategory As Category
-            selectedCategory = New Category
+            Dim selectedCategory As Category = New Category
             ' The Tag holds the category id and Text holds its description. A Tag of Nothing
             ' converts to 0 instead of failing.
             selectedCategory.Id = Convert.ToInt32(item.Tag)
@@ -269,7 +268,7 @@ Public Class FormProjectScreen1
             ' FindItemWithText returns the first item whose text begins with the search string,
             ' starting at index 0; True also searches sub-items, so an employee can be found by ID
             ' or by name. If nothing matches, the current selection stays as it is.
-            Dim startItem As ListViewItem = CType(listviewCombobox.ListView.FindItemWithText(listviewCombobox.GetSearchString, True, 0), ListViewItem)
+            Dim startItem As ListViewItem = listviewCombobox.ListView.FindItemWithText(listviewCombobox.GetSearchString, True, 0)
             If startItem IsNot Nothing Then
                 listviewCombobox.ListView.Items.Item(startItem.Index).Selected = True
                 listviewCombobox.ListView.Items.Item(startItem.Index).EnsureVisible()

@@ -70,7 +70,7 @@ Public Class FormProjectScreen2
 
 #Region " Shared functions "
 
-    Private Sub IsEditable(ByVal value As Boolean)
+    Private Sub Editable(ByVal value As Boolean)
         ExtendedRichTextBoxWhy.ReadOnly = Not value
         ExtendedRichTextBoxInclude.ReadOnly = Not value
         ExtendedRichTextBoxExclude.ReadOnly = Not value
@@ -150,7 +150,7 @@ Public Class FormProjectScreen2
             ExtendedRichTextBoxToBe.Text = project.ToBe
             ' Applied after the texts because ReadOnly only blocks typing, not assignment. It is
             ' re-evaluated on every update.
-            IsEditable(Presenter.IsEditable)
+            Editable(Presenter.IsEditable)
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
         End Try

@@ -48,7 +48,7 @@ Public Class FormProjectScreen3 : Implements IViewProjectScreen3, IViewDescripti
 #End Region
 
 #Region "private methods"
-    Private Sub IsEditable(ByVal value As Boolean)
+    Private Sub Editable(ByVal value As Boolean)
         Me.ExtendedRichTextBoxObjectifs.ReadOnly = Not value
         Me.ExtendedRichTextBoxCost.ReadOnly = Not value
         Me.ExtendedRichTextBoxBenefits.ReadOnly = Not value
@@ -126,7 +126,7 @@ Public Class FormProjectScreen3 : Implements IViewProjectScreen3, IViewDescripti
             Me.ExtendedRichTextBoxAlignations.Text = project.Alignation
             ' Applied after the texts are set. ReadOnly blocks only user typing, not assignments
             ' from code.
-            Me.IsEditable(Me.Presenter.IsEditable)
+            Me.Editable(Me.Presenter.IsEditable)
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
         End Try

@@ -14,7 +14,7 @@ Public Class FormProjectScreen4
 
     Private m_Presenter As PresenterFormProjectScreen4
 
-    Private m_FormTiming_WorkPackage As FormTiming_Team
+    Private m_FormTiming_Team As FormTiming_Team
     Private m_FormWorkPackageEditor As FormWorkPackageEditor
     Private m_FormMilestoneEditor As FormMilestoneEditor
     Private m_FormTeamMemberEditor As FormTeamMemberEditor

@@ -136,7 +136,7 @@ Public Class FormProjectScreen5
     ''' <summary>
     ''' Enable/disable all write (editable) controls based on a boolean check
     ''' </summary>
-    Private Sub IsEditable(ByVal value As Boolean)
+    Private Sub Editable(ByVal value As Boolean)
 
 
         Me.ExtendedRichTextBoxPreconditions.ReadOnly = Not value
@@ -146,7 +146,7 @@ Public Class FormProjectScreen5
         Me.ExtendedRichTextBoxSupport.ReadOnly = Not value
 
 
-    End Sub 'IsEditable
+    End Sub 'Editable
 
 #End Region 'Update view
 
@@ -254,7 +254,7 @@ Public Class FormProjectScreen5
 
             ' ReadOnly only blocks user input, so the texts above are set whatever the previous
             ' edit state was.
-            Me.IsEditable(Me.Presenter.IsEditable)
+            Me.Editable(Me.Presenter.IsEditable)
 
         Catch ex As Exception
             ShowErrorMessage(ex.Message)

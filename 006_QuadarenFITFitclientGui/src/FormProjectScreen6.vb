@@ -66,7 +66,7 @@ Public Class FormProjectScreen6
         End Try
     End Sub
 
-    Private Sub IsEditable(ByVal value As Boolean)
+    Private Sub Editable(ByVal value As Boolean)
         ToolStripButtonShowChanges.Enabled = value
     End Sub
 
@@ -133,7 +133,7 @@ Public Class FormProjectScreen6
 
     Public Sub UpdateView() Implements IViewProjectScreen6.UpdateView
         ' Only the show-changes button follows editability; preview and save stay enabled.
-        IsEditable(Presenter.IsEditable)
+        Editable(Presenter.IsEditable)
     End Sub
 
 #End Region

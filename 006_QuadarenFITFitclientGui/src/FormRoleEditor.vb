@@ -25,8 +25,7 @@ Public Class FormRoleEditor
         Initialize()
         ' Initialize must run first so the presenter exists before the selection is set.
         Presenter.SetSelection(role)
-        ' Setting the text raises TextChanged, so Save becomes enabled when the description is not
-        ' blank.
+        ' Setting the text raises TextChanged, so Save becomes enabled when the name is not blank.
         UpdateView(role)
     End Sub
 #End Region

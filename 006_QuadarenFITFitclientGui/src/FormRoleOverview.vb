@@ -58,7 +58,7 @@ Public Class FormRoleOverview
         If (selectedObject IsNot Nothing) Then
 
             ' The editor is opened by the role's display text; Add passes Nothing here instead.
-            OpenRoleEditor(CStr(selectedObject.Text))
+            OpenRoleEditor(selectedObject.Text)
 
         End If
     End Sub

@@ -177,7 +177,7 @@ Public Class FormTiming_Team
             ' Milestones are reloaded on every mouse down. A click on empty space loads them for
             ' -1.
             Me.Presenter.RequestMilestonesForWorkPackage(Me.Presenter.SelectedWorkPackageId)
-            ' In read-only mode the buttons stay as IsEditable set them.
+            ' In read-only mode the buttons stay as Editable set them.
             If Not Me.IsReadOnlyMode Then
                 ToolStripButtonRemoveWorkPackageEnabled(IsSelected)
                 ToolStripButtonAddMileStoneEnabled(IsSelected)
@@ -268,9 +268,8 @@ Public Class FormTiming_Team
             'A cache hit, so get the ListViewItem from the cache instead of making a new one.
             e.Item = listViewCache.Item(e.ItemIndex)
         Else
-            Dim listViewItem As Global.CustomControls.FourStateListViewItem = Helper.CreateFourStateListViewItem(listView)
             'A cache miss, so create a new ListViewItem and pass it back.
-            e.Item = listViewItem
+            e.Item = Helper.CreateFourStateListViewItem(listView)
 
         End If
 
@@ -281,7 +280,7 @@ Public Class FormTiming_Team
     ''' adding also need a current selection, so turning edit mode on never enables them for
     ''' nothing.
     ''' </summary>
-    Private Sub IsEditable(ByVal value As Boolean)
+    Private Sub Editable(ByVal value As Boolean)
         IsReadOnlyMode = Not value
         ToolStripButtonAddWorkPackageEnabled(value)
         Me.ToolStripButtonRemoveWorkPackageEnabled(value AndAlso Me.ListViewWorkPackage.SelectedIndices.Count > 0)
@@ -414,7 +413,7 @@ Public Class FormTiming_Team
     Public Sub UpdateView() Implements IViewFormTiming_Team.UpdateView
         ' The presenter decides whether editing is allowed, and that decision drives both the
         ' read-only flag and the buttons.
-        Me.IsEditable(Presenter.IsEditable)
+        Me.Editable(Presenter.IsEditable)
     End Sub
 #End Region
 
