@@ -279,15 +279,15 @@ Public Class TaskProjectProposalRevision
     ''' Replaces the item with the same id, or adds the item under the next free id.
     ''' </summary>
     Private Shared Sub AddOrReplace(Of T As IIdentifier)(ByVal items As IList(Of T), ByVal item As T)
-        Dim nextId As Integer = 0
+        Dim highestId As Integer = 0
         For index As Integer = 0 To items.Count - 1
             If items(index).Id = item.Id Then
                 items(index) = item
                 Return
             End If
-            nextId = Math.Max(nextId, items(index).Id)
+            highestId = Math.Max(highestId, items(index).Id)
         Next
-        item.Id = nextId + 1
+        item.Id = highestId + 1
         items.Add(item)
     End Sub
 #End Region
