@@ -10,4 +10,4 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/2525) 2>/dev/null; then
     nohup python3 -m smtpd -n -c DebuggingServer 127.0.0.1:2525 > stubs/run/mail.log 2>&1 &
 fi
 dotnet build -nologo -v q Fitclient.sln
-MONO_IOMAP=all exec mono 006_QuadarenFITFitclientGui/src/bin/Debug/QuadarenFITFitclientGui.exe
+MONO_IOMAP=all exec mono Quadaren.FIT.Fitclient.Gui/bin/Debug/QuadarenFITFitclientGui.exe
