@@ -4,7 +4,7 @@
 # It needs an X display (DISPLAY), e.g. xvfb-run -a ./start.sh on a machine without one.
 set -euo pipefail
 cd "$(dirname "$0")"
-007_QuadarenFITFitclientDataSQL/src/Schema/create-database.sh fitclient
+Quadaren.FIT.Fitclient.Data.SQL/Schema/create-database.sh fitclient
 stubs/start-signin.sh
 if ! (exec 3<>/dev/tcp/127.0.0.1/2525) 2>/dev/null; then
     nohup python3 -m smtpd -n -c DebuggingServer 127.0.0.1:2525 > stubs/run/mail.log 2>&1 &
