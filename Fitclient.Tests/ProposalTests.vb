@@ -180,6 +180,36 @@ Public Class ProposalTests
     End Sub
 
     <Fact>
+    Public Sub AfterASaveTheTimingScreenAddsAMilestoneToTheSavedPackage()
+        Dim editor As PresenterFormProjectEditor = NewProposal("Intranet")
+        Dim timing As New PresenterFormTiming_Team(m_View)
+        Dim workPackageEditor As New PresenterFormWorkPackageEditor(m_View)
+        workPackageEditor.UpdateName("Build")
+        workPackageEditor.UpdateWorkPackage()
+        editor.Save()
+        timing.RequestAllWorkPackages()
+        timing.SelectedWorkPackageId = CInt(timing.ListViewWorkPackageItemCache(0).Tag)
+        editor.Save()
+
+        ' Shown again as ShowChild does: the package pressed before the save is let go.
+        timing.RequestAllWorkPackages()
+        timing.RequestMilestonesForWorkPackage(timing.SelectedWorkPackageId)
+        Assert.Equal(-1, timing.SelectedWorkPackageId)
+        timing.SelectedWorkPackageId = CInt(timing.ListViewWorkPackageItemCache(0).Tag)
+        Dim workPackageId As Integer? = Nothing
+        Dim handler As DispatcherOpenMilestoneEditorViewEvent.OpenMilestoneEditorViewEventHandler = Sub(sender, e) workPackageId = e.Id
+        AddHandler DispatcherOpenMilestoneEditorViewEvent.OpenMilestoneEditorView, handler
+        timing.ShowMilestoneEditor(0)
+        RemoveHandler DispatcherOpenMilestoneEditorViewEvent.OpenMilestoneEditorView, handler
+        Dim milestoneEditor As New PresenterFormMilestoneEditor(m_View, workPackageId.Value)
+        milestoneEditor.UpdateName("Go live")
+        milestoneEditor.UpdateMilestone()
+        timing.RequestMilestonesForWorkPackage(timing.SelectedWorkPackageId)
+
+        Assert.Equal({"Go live"}, timing.ListViewMilestoneItemCache.Select(Function(item) item.Text))
+    End Sub
+
+    <Fact>
     Public Sub TheEditorNamesTheRequiredFieldsStillEmpty()
         Dim editor As New PresenterFormProjectEditor(m_View)
         editor.SetSelection(New ProjectProposalRevision)

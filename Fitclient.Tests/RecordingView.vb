@@ -143,6 +143,8 @@ Friend Class RecordingView
     End Sub
     Public Sub UpdateTimingAndTeam() Implements IViewFormTiming_Team.UpdateView
     End Sub
+    Public Sub ClearSelection() Implements IViewFormTiming_Team.ClearSelection
+    End Sub
     Public Sub UpdateResposible() Implements IViewFormWorkPackageEditor.UpdateResposible
     End Sub
     Public Sub UpdateTeamMember() Implements IViewFormTeamMemberEditor.UpdateTeamMember

@@ -415,6 +415,16 @@ Public Class FormTiming_Team
         ' read-only flag and the buttons.
         Me.Editable(Presenter.IsEditable)
     End Sub
+
+    Public Sub ClearSelection() Implements IViewFormTiming_Team.ClearSelection
+        ' No row is pressed now, so the buttons that act on one wait for a new press.
+        Me.m_SelectedMilestoneId = -1
+        Me.m_SelectedTeamMemberId = -1
+        Me.ListViewWorkPackage.SelectedIndices.Clear()
+        Me.ListViewMilestones.SelectedIndices.Clear()
+        Me.ListViewTeam.SelectedIndices.Clear()
+        Me.Editable(Not Me.IsReadOnlyMode)
+    End Sub
 #End Region
 
 End Class

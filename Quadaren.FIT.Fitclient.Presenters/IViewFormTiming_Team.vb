@@ -8,5 +8,6 @@ Public Interface IViewFormTiming_Team
     Sub UpdateMileStones()
     Sub UpdateTeamMembers()
     Sub UpdateView()
+    Sub ClearSelection()
 
 End Interface

@@ -25,6 +25,8 @@ Public Class PresenterFormTiming_Team
         ' -1 means no work package is selected. RequestMilestonesForWorkPackage treats any id
         ' below 0 as none.
         SelectedWorkPackageId = -1
+        AddHandler DispatcherRefreshViewOnSaveEvent.RefreshViewOnSave, AddressOf RefreshViewOnSave
+        AddHandler DispatcherClosedViewEvent.ClosedView, AddressOf ClosedView
     End Sub
 #End Region
 
@@ -253,6 +255,30 @@ Public Class PresenterFormTiming_Team
 #End Region
 
 #Region "Helpers"
+    ''' <summary>
+    ''' The screen lives as long as its project editor: when the editor closes, this presenter
+    ''' leaves the shared dispatchers.
+    ''' </summary>
+    Private Sub ClosedView(ByVal sender As Object, ByVal e As ClosedViewEvent)
+        If sender.GetType Is GetType(PresenterFormProjectEditor) Then
+            RemoveHandler DispatcherRefreshViewOnSaveEvent.RefreshViewOnSave, AddressOf RefreshViewOnSave
+            RemoveHandler DispatcherClosedViewEvent.ClosedView, AddressOf ClosedView
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A save stores the revision as new rows under new ids, so no id pressed before it names a
+    ''' row any more. The lists are filled from the saved revision and wait for a new press, as at
+    ''' the first show.
+    ''' </summary>
+    Private Sub RefreshViewOnSave(ByVal sender As Object, ByVal e As RefreshViewOnSaveEvent)
+        SelectedWorkPackageId = -1
+        CurrentView.ClearSelection()
+        RequestAllWorkPackages()
+        RequestMilestonesForWorkPackage(SelectedWorkPackageId)
+        RequestAllTeamMembers()
+    End Sub
+
     ''' <summary>
     ''' Keeps only the message and the inner exception. The caught exception's type and stack
     ''' trace are not carried over.
